@@ -53,7 +53,7 @@ Public Class frmAbout
 
 #Region "Links events"
 
-    Private Sub lblZalroniaSite_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub lblZalroniaSite_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lblZalroniaSite.LinkClicked
 
         Dim sURL As String = "https://www.zalronia.com"
 

@@ -260,7 +260,7 @@ Module modSetup
     Private Sub LoadDefaultChartsOptions()
 
         ' Four charts share these defaults. ChartOptions needs at least four elements, and the
-        ' Charts members used after the loop must fall in 0 to 3 to receive them. Each pass
+        ' CHtype members used after the loop must fall in 0 to 3 to receive them. Each pass
         ' creates six new Font objects, 24 in all, so no chart shares a font with another.
         For index As Integer = 0 To 3
 
@@ -481,31 +481,31 @@ Module modSetup
 
         ' The loop never sets chart titles, series names, series types or axis titles, so each
         ' chart gets them only here.
-        ChartOptions(Charts.PlotFile).sTitle = "Plot file"
-        ChartOptions(Charts.PlotFile).YSeries.sName = "Concentration"
-        ChartOptions(Charts.PlotFile).YSeries.Type = DataVisualization.Charting.SeriesChartType.Point
-        ChartOptions(Charts.PlotFile).XAxis.sTitle = "Distance (m)"
-        ChartOptions(Charts.PlotFile).YAxis.sTitle = "Concentration"
+        ChartOptions(CHtype.PlotFile).sTitle = "Plot file"
+        ChartOptions(CHtype.PlotFile).YSeries.sName = "Concentration"
+        ChartOptions(CHtype.PlotFile).YSeries.Type = DataVisualization.Charting.SeriesChartType.Point
+        ChartOptions(CHtype.PlotFile).XAxis.sTitle = "Distance (m)"
+        ChartOptions(CHtype.PlotFile).YAxis.sTitle = "Concentration"
 
-        ChartOptions(Charts.Maximum).sTitle = "Maximum concentrations"
-        ChartOptions(Charts.Maximum).YSeries.sName = "Concentration"
-        ChartOptions(Charts.Maximum).YSeries.Type = DataVisualization.Charting.SeriesChartType.Point
-        ChartOptions(Charts.Maximum).XAxis.sTitle = "Distance (m)"
-        ChartOptions(Charts.Maximum).YAxis.sTitle = "Concentration"
+        ChartOptions(CHtype.MaxFile).sTitle = "Maximum concentrations"
+        ChartOptions(CHtype.MaxFile).YSeries.sName = "Concentration"
+        ChartOptions(CHtype.MaxFile).YSeries.Type = DataVisualization.Charting.SeriesChartType.Point
+        ChartOptions(CHtype.MaxFile).XAxis.sTitle = "Distance (m)"
+        ChartOptions(CHtype.MaxFile).YAxis.sTitle = "Concentration"
 
-        ChartOptions(Charts.Maximum_Polar).sTitle = "Maximum concentrations"
-        ChartOptions(Charts.Maximum_Polar).YSeries.sName = "Concentration"
+        ChartOptions(CHtype.FlowSectorsConcentrations).sTitle = "Maximum concentrations"
+        ChartOptions(CHtype.FlowSectorsConcentrations).YSeries.sName = "Concentration"
         ' For the polar charts, the X axis title names the plotted value and the Y axis title
         ' names the flow sector.
-        ChartOptions(Charts.Maximum_Polar).YSeries.Type = DataVisualization.Charting.SeriesChartType.Polar
-        ChartOptions(Charts.Maximum_Polar).XAxis.sTitle = "Concentration (ug/m3)"
-        ChartOptions(Charts.Maximum_Polar).YAxis.sTitle = "Flow sector (deg)"
+        ChartOptions(CHtype.FlowSectorsConcentrations).YSeries.Type = DataVisualization.Charting.SeriesChartType.Polar
+        ChartOptions(CHtype.FlowSectorsConcentrations).XAxis.sTitle = "Concentration (ug/m3)"
+        ChartOptions(CHtype.FlowSectorsConcentrations).YAxis.sTitle = "Flow sector (deg)"
 
-        ChartOptions(Charts.Impact_Distance_Polar).sTitle = "Impact distance"
-        ChartOptions(Charts.Impact_Distance_Polar).YSeries.sName = "Distance"
-        ChartOptions(Charts.Impact_Distance_Polar).YSeries.Type = DataVisualization.Charting.SeriesChartType.Polar
-        ChartOptions(Charts.Impact_Distance_Polar).XAxis.sTitle = "Distance (m)"
-        ChartOptions(Charts.Impact_Distance_Polar).YAxis.sTitle = "Flow sector (deg)"
+        ChartOptions(CHtype.FlowSectorsDistances).sTitle = "Impact distance"
+        ChartOptions(CHtype.FlowSectorsDistances).YSeries.sName = "Distance"
+        ChartOptions(CHtype.FlowSectorsDistances).YSeries.Type = DataVisualization.Charting.SeriesChartType.Polar
+        ChartOptions(CHtype.FlowSectorsDistances).XAxis.sTitle = "Distance (m)"
+        ChartOptions(CHtype.FlowSectorsDistances).YAxis.sTitle = "Flow sector (deg)"
 
     End Sub
 

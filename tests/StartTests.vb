@@ -1,0 +1,63 @@
+Imports Aerscreen_Easy.QLM
+
+Public Class StartTests
+
+    <Fact>
+    Public Sub LicenceStandInRefusesAKey()
+        Dim sMsg As String = Nothing
+        Dim bValid As Boolean = True
+        Assert.False(New LV().ValidateLicense(String.Empty, "ANY-KEY", "ID", bValid, sMsg))
+        Assert.False(bValid)
+        Assert.False(New LV().ValidateLicenseAtStartup("ID", bValid, sMsg))
+    End Sub
+
+    <Fact>
+    Public Sub SavedConfigurationLoadsBack()
+        Start()
+        modSetup.ApplyDefaultValues()
+        Options.sOutputDirectory = Path.GetTempPath()
+        Options.sRunTitle = "Round trip"
+        Options.sLandUse = LandUse.Urban.ToString
+        Options.iPopulation = 25000
+        Source.sSourceType = Sources.POINT.ToString
+        Source.dEmissionRate = 1.5
+        Source.dStackHeight = 30
+        Source.dStackDiameter = 2
+        Source.sStackTemperatureOption = StackTemperatureOptions.TemperatureDifference.ToString
+        Source.dStackTemperatureDifference = 40
+        Source.bUseVelocity = False
+        Source.dStackFlowRate = 900
+        Meteorology.dMinT = 260
+        Meteorology.dMaxT = 305
+        Meteorology.dMinWS = 1
+        Meteorology.dRoughness = 0.3
+        Dim saved = (Options, Source, Meteorology)
+
+        sConfigurationFile = Path.Combine(Path.GetTempPath(), "roundtrip.aee")
+        CreateXmlFile().Save(sConfigurationFile)
+        modSetup.ApplyDefaultValues()
+
+        Assert.True(bLoadConfiguration())
+        Assert.Equal(saved, (Options, Source, Meteorology))
+    End Sub
+
+    <Fact>
+    Public Sub NumericBoxesAcceptOnlyAllowedKeys()
+        Dim box As New TextBox
+        Dim Filter = Function(c As Char, bNegative As Boolean, bDecimal As Boolean, bExponent As Boolean) As Short
+                         Dim KeyAscii As Short = AscW(c)
+                         modUtilities.AccettaSoloNumeri(KeyAscii, box, bNegative, bDecimal, bExponent)
+                         Return KeyAscii
+                     End Function
+        Assert.Equal(AscW("7"c), Filter("7"c, False, False, False))
+        Assert.Equal(8S, Filter(ChrW(8), False, False, False))
+        Assert.Equal(0S, Filter("a"c, True, True, True))
+        Assert.Equal(0S, Filter("-"c, False, True, True))
+        Assert.Equal(AscW("-"c), Filter("-"c, True, False, False))
+        Assert.Equal(0S, Filter("."c, True, False, True))
+        Assert.Equal(AscW("."c), Filter("."c, False, True, False))
+        Assert.Equal(0S, Filter("E"c, True, True, False))
+        Assert.Equal(AscW("e"c), Filter("e"c, False, False, True))
+    End Sub
+
+End Class
