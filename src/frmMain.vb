@@ -667,7 +667,7 @@ Public Class frmMain
                 PrintLine(iTemp, Terrain.sTerrainFormat & "   Prepared with AERSCREEN Easy")
                 PrintLine(iTemp, "         ----------------------------------------------")
                 PrintLine(iTemp, "NADGRIDS")
-                Dim b As Byte
+                Dim b As Integer
 
                 For b = 0 To Terrain.iTerrainFiles - 1
                     ' Each path is quoted so that names with spaces stay a single token.
@@ -705,7 +705,13 @@ Public Class frmMain
             ' The batch file is passed as the executable with empty arguments, so Arguments is
             ' never set. The working directory is the output folder, which is where go.bat finds
             ' aerscreen.exe by bare name and where the copies above were placed.
-            StartEXE(sBATAdd, sEXE, Options.sOutputDirectory, sErrMsg, sOutput)
+            If Environment.OSVersion.Platform = PlatformID.Unix Then
+                ' No batch files under Mono: do what go.bat's line does.
+                StartEXE(Options.sOutputDirectory & "aerscreen.exe", sEXE, Options.sOutputDirectory, sErrMsg, sOutput, Executables.sInput)
+                File.WriteAllText(sInput, sOutput)
+            Else
+                StartEXE(sBATAdd, sEXE, Options.sOutputDirectory, sErrMsg, sOutput)
+            End If
             Me.Cursor = Cursors.Default
 
             txtDisplay.Text &= "Simulation terminated ..." & vbCrLf
@@ -759,10 +765,10 @@ Public Class frmMain
         cmbSurfaceMeteo_Grids.Items.Add("Select")
         For Each fi In aryFi
             If fi.ToString.IndexOf("_") <> -1 Then 'ignore other files like aermod.sfc
-                ' The items are FileInfo objects. The selection handlers append the item text to
-                ' Options.sOutputDirectory, so the text must be the bare file name.
-                cmbSurfaceMeteo.Items.Add(fi)
-                cmbSurfaceMeteo_Grids.Items.Add(fi)
+                ' The items are the bare file names: the selection handlers append the item text to
+                ' Options.sOutputDirectory (a FileInfo shows its full path under Mono).
+                cmbSurfaceMeteo.Items.Add(fi.Name)
+                cmbSurfaceMeteo_Grids.Items.Add(fi.Name)
             End If
         Next
 
@@ -786,8 +792,8 @@ Public Class frmMain
         cmbProfileMeteo_Grids.Items.Add("Select")
         For Each fi In aryFi
             If fi.ToString.IndexOf("_") <> -1 Then 'ignore other files like aermod.pfl
-                cmbProfileMeteo.Items.Add(fi)
-                cmbProfileMeteo_Grids.Items.Add(fi)
+                cmbProfileMeteo.Items.Add(fi.Name)
+                cmbProfileMeteo_Grids.Items.Add(fi.Name)
             End If
         Next
 
@@ -868,12 +874,13 @@ Public Class frmMain
     ''' come back in sErr rather than as exceptions, and on an exception sOut is left as it was
     ''' passed.
     ''' </summary>
-    Private Sub StartEXE(ByVal sExe As String, ByVal sArgs As String, ByVal sDir As String, ByRef sErr As String, ByRef sOut As String)
+    Private Sub StartEXE(ByVal sExe As String, ByVal sArgs As String, ByVal sDir As String, ByRef sErr As String, ByRef sOut As String, Optional ByVal sInputFile As String = Nothing)
         'description  : start EXE passing argument
         '               redirects the output
         'arguments    : string sExe        : executable (including full path)
         '               string sArgs       : arguments for the executable file
         '               string sDir        : full path of directory
+        '               string sInputFile  : file sent to the standard input (optional)
         'returns      : string sErr        : error, if any
         '               string sOut        : standard output of the executable
         'date         : January 2023
@@ -887,6 +894,7 @@ Public Class frmMain
             procInfo.CreateNoWindow = True
             procInfo.RedirectStandardOutput = True
             procInfo.RedirectStandardError = True
+            procInfo.RedirectStandardInput = sInputFile IsNot Nothing
 
             ' An empty sArgs or sDir leaves the ProcessStartInfo default. With an empty sDir the
             ' process starts in this application's current directory.
@@ -898,6 +906,10 @@ Public Class frmMain
             p.Start()
 
             txtDisplay.Text &= "Starting time: " & p.StartTime.ToString & vbCrLf
+            If sInputFile IsNot Nothing Then
+                p.StandardInput.Write(File.ReadAllText(sInputFile))
+                p.StandardInput.Close()
+            End If
             Dim sr As System.IO.StreamReader = p.StandardOutput
             Dim er As System.IO.StreamReader = p.StandardError
 

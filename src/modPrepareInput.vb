@@ -335,7 +335,7 @@ Module modPrepareInput
 				PrintLine(iFn, "N")
 			End If
 
-			If Not Options.bUseTerrain Then
+			If Not Options.bUseTerrain Or Source.sSourceType = Sources.AREA.ToString Then
 
 				' Not using terrain
 				PrintLine(iFn, Terrain.dSourceBaseHeight)

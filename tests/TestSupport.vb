@@ -8,11 +8,50 @@ Module TestSupport
 
     Private bStarted As Boolean
 
+    ''' <summary>The program's default instance of frmMain, which its modules use.</summary>
+    Public ReadOnly Property Main As frmMain
+        Get
+            Return Aerscreen_Easy.My.MyProject.Forms.frmMain
+        End Get
+    End Property
+
     Public Sub Start()
         If bStarted Then Return
         bStarted = True
         modSetup.Initialise()
+        oAEZ = New AEZ.aez()
+        ' Under the test host the program's folder is where its assembly lies.
+        Dim sUSEPA As String = Path.GetDirectoryName(GetType(frmMain).Assembly.Location) & "\usepa\"
+        Executables.sAERSCREEN = sUSEPA & "aerscreen.exe"
+        Executables.sAERMOD = sUSEPA & "aermod.exe"
+        Executables.sAERMAP = sUSEPA & "aermap.exe"
+        Executables.sAERSURFACE = sUSEPA & "aersurface.exe"
+        Executables.sMAKEMET = sUSEPA & "makemet.exe"
+        Executables.sBPIPPRM = sUSEPA & "bpipprm.exe"
+        Executables.sConusLas = sUSEPA & "conus.las"
+        Executables.sConusLos = sUSEPA & "conus.los"
         System.Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo("en-US", False)
+    End Sub
+
+    ''' <summary>A POINT source project, as the dialogs leave it, writing into a new folder.</summary>
+    Public Sub DefinePointProject()
+        Start()
+        modSetup.ApplyDefaultValues()
+        Options.sOutputDirectory = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N")) & "/"
+        Directory.CreateDirectory(Options.sOutputDirectory)
+        Options.sRunTitle = "Test run"
+        Source.sSourceType = Sources.POINT.ToString
+        Source.dEmissionRate = 1
+        Source.dStackHeight = 20
+        Source.dStackDiameter = 1
+        Source.dStackTemperature = 400
+        Source.dStackExitVelocity = 10
+        Meteorology.dAlbedo = 0.2
+        Meteorology.dBowenRatio = 1
+        Meteorology.dRoughness = 0.1
+        InputDefined.bOptions = True
+        InputDefined.bSource = True
+        InputDefined.bMeteorology = True
     End Sub
 
     ''' <summary>Runs the action, closing every message box it opens; returns their captions.</summary>
@@ -22,7 +61,8 @@ Module TestSupport
         AddHandler tmr.Tick, Sub()
                                  For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                                      If f.Modal Then
-                                         captions.Add(f.Text)
+                                         Dim fld = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+                                         captions.Add(f.Text & If(fld Is Nothing, "", ": " & CStr(fld.GetValue(f))))
                                          f.Close()
                                      End If
                                  Next

@@ -1,0 +1,62 @@
+Imports System.Reflection
+
+Public Class RunTests
+
+    Private Shared Sub Run()
+        GetType(frmMain).GetMethod("LaunchSimulation", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Main, Nothing)
+    End Sub
+
+    <Fact>
+    Public Sub RunWritesTheOutputFilesAndEnablesTheOutputMenus()
+        DefinePointProject()
+        BuildingDownwash.bNotUsed = False
+        BuildingDownwash.bGeometry = True
+        BuildingDownwash.dBuildingHeight = 15
+        BuildingDownwash.dBuildingMaximumDimension = 40
+        BuildingDownwash.dBuildingMinimumDimension = 20
+        BuildingDownwash.dStackDistance = 10
+        Dim captions = CloseDialogs(Sub()
+                                        modPrepareInput.PrepareInput()
+                                        Run()
+                                    End Sub)
+        Assert.Equal(1, captions.Count) 'only "Input file correctly prepared", no error
+        For Each sFile In {"ae_ez.out", "ae_ez_max_conc_distance.txt", "aerscreen.log", "makemet.log", "aerscreen.inp", "aermod.out", "prc.ou"}
+            Assert.True(File.Exists(Options.sOutputDirectory & sFile), sFile)
+        Next
+        Assert.Contains("FLOW SECTOR ANALYSIS", File.ReadAllText(Options.sOutputDirectory & "ae_ez.out"))
+        Assert.False(File.Exists(Options.sOutputDirectory & "aerscreen.exe"))
+        Assert.True(Main.mnuOutput.Enabled)
+        Assert.True(Main.mnuAerscreenOut.Enabled)
+        Assert.True(Main.mnuMaximumConcentrations_Grids.Enabled)
+        Assert.True(Main.tsmiConcentrationsVsFlowSector.Enabled)
+        Assert.Equal(2, Main.cmbSurfaceMeteo.Items.Count)
+        ' the grids read the stand-in's files without an error message
+        Assert.Empty(CloseDialogs(Sub()
+                                      Main.mnuMaximumConcentrations_Grids.PerformClick()
+                                      Assert.Equal(File.ReadAllLines(Options.sOutputDirectory & "ae_ez_max_conc_distance.txt").Length - 1, CType(Main.grdDisplay.DataSource, DataTable).Rows.Count)
+                                      Main.cmbSurfaceMeteo_Grids.SelectedIndex = 1
+                                      Main.cmbProfileMeteo_Grids.SelectedIndex = 1
+                                  End Sub))
+        Assert.Equal(8, CType(Main.grdDisplay.DataSource, DataTable).Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub AreaSourceWithTerrainWritesNoCoordinates()
+        DefinePointProject()
+        Options.bUseTerrain = True
+        Source.sSourceType = Sources.AREA.ToString
+        Source.dReleaseHeight = 2
+        Source.dFirstSize = 10
+        Source.dSecondSize = 5
+        CloseDialogs(Sub()
+                         modPrepareInput.PrepareInput()
+                         Run()
+                     End Sub)
+        Assert.True(File.Exists(Options.sOutputDirectory & "ae_ez.out"))
+        Dim answers = File.ReadAllLines(Executables.sInput).Select(Function(s) s.Trim()).ToList()
+        ' terrain, probe distance, discrete receptors, flagpole, base height, then the meteorology
+        Dim iProbe = answers.IndexOf("5000")
+        Assert.Equal({"N", "5000", "N", "N", "0", "250", "310"}, answers.Skip(iProbe - 1).Take(7))
+    End Sub
+
+End Class
