@@ -41,6 +41,7 @@ Public Class frmBuildingDownwash
                 optExistingFile.Checked = True
                 grpFile.Enabled = True
                 grpBuildingGeometry.Enabled = False
+                txtBPIPPRM.Text = BuildingDownwash.sBPIPPRMFile
             ElseIf BuildingDownwash.bGeometry Then
                 optBuildingGeometry.Checked = True
                 grpFile.Enabled = False

@@ -79,7 +79,7 @@ Public Class frmFumigation
             Fumigation.bInverseFumigation = chkInversionFumigation.Checked
             Fumigation.bShorelineFumigation = chkShorelineFumigation.Checked
             Fumigation.bShorelineDirection = chkSpecificDirection.Checked
-            Fumigation.dShorelineDistance = CType(txtDistanceShoreline.Text, Double)
+            If chkShorelineFumigation.Checked Then Fumigation.dShorelineDistance = CType(txtDistanceShoreline.Text, Double)
             If chkSpecificDirection.Checked Then
                 Fumigation.dShorelineDirection = CType(txtDirectionShoreline.Text, Double)
             Else

@@ -1575,11 +1575,11 @@ Public Class frmMain
             AppendText("Source height (" & sHeight & "): " & Source.dStackHeight.ToString, False)
             AppendText("Source diameter (" & sDiameter & "): " & Source.dStackDiameter.ToString, False)
             ' An option text other than the three listed writes no temperature line.
-            If Source.sStackTemperatureOption = "Emission temperature" Then
+            If Source.sStackTemperatureOption = StackTemperatureOptions.EmissionTemperature.ToString Then
                 AppendText("Emission temperature (" & sTemperature & "): " & Source.dStackTemperature.ToString, False)
-            ElseIf Source.sStackTemperatureOption = "Ambient temperature" Then
+            ElseIf Source.sStackTemperatureOption = StackTemperatureOptions.AmbientTemperature.ToString Then
                 AppendText("Emission temperature: Ambient", False)
-            ElseIf Source.sStackTemperatureOption = "Constant difference" Then
+            ElseIf Source.sStackTemperatureOption = StackTemperatureOptions.TemperatureDifference.ToString Then
                 AppendText("Emission temperature difference (" & sTemperature & "): " & Source.dStackTemperatureDifference.ToString, False)
             End If
             If Source.bUseVelocity Then

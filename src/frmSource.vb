@@ -160,8 +160,8 @@ Public Class frmSource
                     txtSecondSize.Text = Source.dSecondSize.ToString
                 End If
             Case Sources.AREACIRC.ToString
-                If Source.dInitialLateralDimension <> Nothing Then
-                    txtInitialLateralDimension.Text = Source.dInitialLateralDimension.ToString
+                If Source.dInitialVerticalDimension <> Nothing Then
+                    txtInitialVerticalDimension.Text = Source.dInitialVerticalDimension.ToString
                 End If
                 If Source.dReleaseHeight <> Nothing Then
                     txtReleaseHeight.Text = Source.dReleaseHeight.ToString

@@ -421,6 +421,8 @@ Module modConfiguration
             AddXmlNewLine(xml_document, item_node, 8)
             AddXmlElement(xml_document, item_node, "TerrainFormat").InnerText = Terrain.sTerrainFormat
             AddXmlNewLine(xml_document, item_node, 8)
+            AddXmlElement(xml_document, item_node, "TerrainUnits").InnerText = Terrain.sUnits
+            AddXmlNewLine(xml_document, item_node, 8)
             AddXmlElement(xml_document, item_node, "FillGaps").InnerText = CStr(Terrain.bFillGaps)
             AddXmlNewLine(xml_document, item_node, 8)
             AddXmlElement(xml_document, item_node, "TerrainFiles").InnerText = CStr(Terrain.iTerrainFiles)

@@ -659,15 +659,15 @@ Module modSetup
 
         End Select
 
-        Dim ArraySources() As String = {"Point (uncapped vertical stack)", "Capped stack", _
-                                  "Horizontal stack", "Flare", "Volume", "Rectangular area", "Circular area"}
+        Dim ArraySources() As String = {Sources.POINT.ToString, Sources.POINTCAP.ToString, _
+                                  Sources.POINTHOR.ToString, Sources.FLARE.ToString, Sources.VOLUME.ToString, Sources.AREA.ToString, Sources.AREACIRC.ToString}
 
         'verify emission rate
         If Source.dEmissionRate <= 0 Then sMessage = "Insert a positive value for the emission rate." _
                         & Environment.NewLine & sMessage
 
-        ' The cases compare sSourceType with the descriptive texts in ArraySources. Any other
-        ' value matches no case, so every source-specific check is skipped without a message.
+        ' The cases compare sSourceType with the Sources names in ArraySources, as frmSource and
+        ' bLoadConfiguration store it. Any other value matches no case and is not checked.
         Select Case Source.sSourceType
 
             Case ArraySources(0), ArraySources(1), ArraySources(2)

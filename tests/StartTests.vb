@@ -31,14 +31,15 @@ Public Class StartTests
         Meteorology.dMaxT = 305
         Meteorology.dMinWS = 1
         Meteorology.dRoughness = 0.3
-        Dim saved = (Options, Source, Meteorology)
+        Terrain.sUnits = TerrainUnits.DECIMETERS.ToString
+        Dim saved = (Options, Source, Meteorology, Terrain.sUnits)
 
         sConfigurationFile = Path.Combine(Path.GetTempPath(), "roundtrip.aee")
         CreateXmlFile().Save(sConfigurationFile)
         modSetup.ApplyDefaultValues()
 
         Assert.True(bLoadConfiguration())
-        Assert.Equal(saved, (Options, Source, Meteorology))
+        Assert.Equal(saved, (Options, Source, Meteorology, Terrain.sUnits))
     End Sub
 
     <Fact>
