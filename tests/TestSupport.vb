@@ -20,16 +20,6 @@ Module TestSupport
         bStarted = True
         modSetup.Initialise()
         oAEZ = New AEZ.aez()
-        ' Under the test host the program's folder is where its assembly lies.
-        Dim sUSEPA As String = Path.GetDirectoryName(GetType(frmMain).Assembly.Location) & "\usepa\"
-        Executables.sAERSCREEN = sUSEPA & "aerscreen.exe"
-        Executables.sAERMOD = sUSEPA & "aermod.exe"
-        Executables.sAERMAP = sUSEPA & "aermap.exe"
-        Executables.sAERSURFACE = sUSEPA & "aersurface.exe"
-        Executables.sMAKEMET = sUSEPA & "makemet.exe"
-        Executables.sBPIPPRM = sUSEPA & "bpipprm.exe"
-        Executables.sConusLas = sUSEPA & "conus.las"
-        Executables.sConusLos = sUSEPA & "conus.los"
         System.Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo("en-US", False)
     End Sub
 
