@@ -249,7 +249,8 @@ Public Class frmMain
             If (MessageBox.Show("Are you sure you want to Exit the application ?", "Exit", MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = vbCancel) Then
                 e.Cancel = True
             End If
-        Else
+        ElseIf e.CloseReason <> CloseReason.ApplicationExitCall Then
+            ' Mono raises FormClosing again from inside Application.Exit: no second call from there.
             Application.Exit()
         End If
     End Sub
