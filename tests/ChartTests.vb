@@ -2,21 +2,6 @@ Imports System.Windows.Forms.DataVisualization.Charting
 
 Public Class ChartTests
 
-    ''' <summary>A run with building downwash and debug files, whose output the charts read.</summary>
-    Private Shared Sub RunWithDownwash()
-        DefinePointProject()
-        Options.bDebug = True
-        BuildingDownwash.bNotUsed = False
-        BuildingDownwash.bGeometry = True
-        BuildingDownwash.dBuildingHeight = 15
-        BuildingDownwash.dBuildingMaximumDimension = 40
-        BuildingDownwash.dBuildingMinimumDimension = 20
-        Assert.Single(CloseDialogs(Sub()
-                                       modPrepareInput.PrepareInput()
-                                       GetType(frmMain).GetMethod("LaunchSimulation", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Main, Nothing)
-                                   End Sub))
-    End Sub
-
     <Theory>
     <InlineData(CHtype.PlotFile, "aerscreen.plt", 2, 0, 2)>
     <InlineData(CHtype.MaxFile, "ae_ez_max_conc_distance.txt", 1, 1, 0)>

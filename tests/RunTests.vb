@@ -1,25 +1,8 @@
-Imports System.Reflection
-
 Public Class RunTests
-
-    Private Shared Sub Run()
-        GetType(frmMain).GetMethod("LaunchSimulation", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Main, Nothing)
-    End Sub
 
     <Fact>
     Public Sub RunWritesTheOutputFilesAndEnablesTheOutputMenus()
-        DefinePointProject()
-        BuildingDownwash.bNotUsed = False
-        BuildingDownwash.bGeometry = True
-        BuildingDownwash.dBuildingHeight = 15
-        BuildingDownwash.dBuildingMaximumDimension = 40
-        BuildingDownwash.dBuildingMinimumDimension = 20
-        BuildingDownwash.dStackDistance = 10
-        Dim captions = CloseDialogs(Sub()
-                                        modPrepareInput.PrepareInput()
-                                        Run()
-                                    End Sub)
-        Assert.Equal(1, captions.Count) 'only "Input file correctly prepared", no error
+        RunWithDownwash()
         For Each sFile In {"ae_ez.out", "ae_ez_max_conc_distance.txt", "aerscreen.log", "makemet.log", "aerscreen.inp", "aermod.out", "prc.ou"}
             Assert.True(File.Exists(Options.sOutputDirectory & sFile), sFile)
         Next

@@ -44,6 +44,28 @@ Module TestSupport
         InputDefined.bMeteorology = True
     End Sub
 
+    ''' <summary>Run as the Run menu starts it (frmMain.LaunchSimulation).</summary>
+    Public Sub Run()
+        GetType(frmMain).GetMethod("LaunchSimulation", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Main, Nothing)
+    End Sub
+
+    ''' <summary>Prepares and runs the POINT project with building downwash and debug files.</summary>
+    Public Sub RunWithDownwash()
+        DefinePointProject()
+        Options.bDebug = True
+        BuildingDownwash.bNotUsed = False
+        BuildingDownwash.bGeometry = True
+        BuildingDownwash.dBuildingHeight = 15
+        BuildingDownwash.dBuildingMaximumDimension = 40
+        BuildingDownwash.dBuildingMinimumDimension = 20
+        BuildingDownwash.dStackDistance = 10
+        ' only "Input file correctly prepared", no error
+        Assert.Single(CloseDialogs(Sub()
+                                       modPrepareInput.PrepareInput()
+                                       Run()
+                                   End Sub))
+    End Sub
+
     ''' <summary>Runs the action, closing every message box it opens; returns their captions.</summary>
     Public Function CloseDialogs(ByVal job As Action) As List(Of String)
         Dim captions As New List(Of String)
