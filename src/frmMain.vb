@@ -707,8 +707,9 @@ Public Class frmMain
             ' never set. The working directory is the output folder, which is where go.bat finds
             ' aerscreen.exe by bare name and where the copies above were placed.
             If Environment.OSVersion.Platform = PlatformID.Unix Then
-                ' No batch files under Mono: do what go.bat's line does.
-                StartEXE(Options.sOutputDirectory & "aerscreen.exe", sEXE, Options.sOutputDirectory, sErrMsg, sOutput, Executables.sInput)
+                ' No batch files under Mono: do what go.bat's line does (a working folder with
+                ' backslashes stops the child there).
+                StartEXE(Options.sOutputDirectory & "aerscreen.exe", sEXE, Options.sOutputDirectory.Replace("\", "/"), sErrMsg, sOutput, Executables.sInput)
                 File.WriteAllText(sInput, sOutput)
             Else
                 StartEXE(sBATAdd, sEXE, Options.sOutputDirectory, sErrMsg, sOutput)

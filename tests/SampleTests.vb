@@ -15,6 +15,14 @@ Public Class SampleTests
         Assert.True(Main.mnuPrepareInput.Enabled)
         Assert.Equal({"Correct: Input correctly verified."}, CloseDialogs(AddressOf modSetup.VerifyInput))
         Assert.True(File.Exists(sUserGuideFile), sUserGuideFile)
+
+        ' and it runs in the samples folder, whose path has backslashes
+        File.Delete(Options.sOutputDirectory & "ae_ez.out")
+        Assert.Single(CloseDialogs(Sub()
+                                       modPrepareInput.PrepareInput()
+                                       Run()
+                                   End Sub))
+        Assert.True(File.Exists(Options.sOutputDirectory & "ae_ez.out"))
     End Sub
 
 End Class
