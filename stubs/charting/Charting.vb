@@ -410,9 +410,8 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                 If s.MarkerBorderWidth > 0 Then g.DrawEllipse(New Pen(s.MarkerBorderColor, s.MarkerBorderWidth), q.X - m / 2, q.Y - m / 2, m, m)
             Next
             If s.IsValueShownAsLabel Then
-                For Each q As PointF In p
-                    Dim d As DataPoint = s.Points(Array.IndexOf(p, q))
-                    g.DrawString(d.YValues(0).ToString(s.LabelFormat), s.Font, New SolidBrush(s.LabelForeColor), q.X + m / 2, q.Y - m)
+                For i As Integer = 0 To p.Length - 1
+                    g.DrawString(s.Points(i).YValues(0).ToString(s.LabelFormat), s.Font, New SolidBrush(s.LabelForeColor), p(i).X + m / 2, p(i).Y - m)
                 Next
             End If
         End Sub
