@@ -12,6 +12,28 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub StartEndsCleanlyWhenRegistrationIsClosed()
+        ' Load maximises the window after its checks; here it stops earlier, since the test host's
+        ' folder has no aez.dll to check.
+        Aerscreen_Easy.My.MyProject.Forms.frmMain = Nothing
+        Main.WindowState = FormWindowState.Maximized
+        Dim tmr As New Timer With {.Interval = 50}
+        AddHandler tmr.Tick, Sub()
+                                 For Each f In Application.OpenForms.OfType(Of frmR)().ToList()
+                                     f.btnClose.PerformClick()
+                                 Next
+                             End Sub
+        tmr.Start()
+        Try
+            GetType(frmMain).Assembly.EntryPoint.Invoke(Nothing, {New String() {}})
+        Finally
+            tmr.Dispose()
+            ' takes the quit message that Application.Exit leaves, so later dialogs still wait
+            Application.DoEvents()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub SavedConfigurationLoadsBack()
         Start()
         modSetup.ApplyDefaultValues()
