@@ -59,4 +59,119 @@ Public Class InputTests
         Assert.True(InputDefined.bBuilding)
     End Sub
 
+    <Fact>
+    Public Sub OptionsDialogRefusesASmallUrbanPopulationAndStoresTheOptions()
+        Start()
+        modSetup.ApplyDefaultValues()
+        modSetup.EnableDisableMenu()
+        Main.txtDisplay.Clear()
+        UseDialog(Of frmOptions)(Main.mnuOptions, Sub(f)
+                                                      f.txtOutputDirectory.Text = Path.GetTempPath()
+                                                      f.txtTitle.Text = "Options test"
+                                                      f.cmbUnits.Text = Units.English.ToString
+                                                      f.cmbLandUse.Text = LandUse.Urban.ToString
+                                                      f.chkTerrain.Checked = True
+                                                      f.txtPopulation.Text = "50"
+                                                      f.btnOk.PerformClick()
+                                                      Assert.True(f.Visible)
+                                                      Assert.False(InputDefined.bOptions)
+                                                      f.txtPopulation.Text = "50000"
+                                                      f.btnOk.PerformClick()
+                                                  End Sub)
+        Assert.Equal(("Options test", "English", "Urban", 50000, True), (Options.sRunTitle, Options.sUnits, Options.sLandUse, Options.iPopulation, Options.bUseTerrain))
+        Assert.Contains("Population: 50000", Main.txtDisplay.Text)
+        Assert.Contains("Terrain used: Yes", Main.txtDisplay.Text)
+    End Sub
+
+    <Fact>
+    Public Sub MeteorologyDialogRefusesAMissingAersurfaceFileAndStoresTheManualSurface()
+        DefinePointProject()
+        modSetup.EnableDisableMenu()
+        UseDialog(Of frmMeteorology)(Main.mnuMeteorology, Sub(f)
+                                                              f.optAERSURFACE.Checked = True
+                                                              f.txtAERSURFACE.Text = Path.Combine(Path.GetTempPath(), "missing.aersurface")
+                                                              f.btnOk.PerformClick()
+                                                              Assert.True(f.Visible)
+                                                              Assert.False(Meteorology.bAERSURFACE)
+                                                              f.optManually.Checked = True
+                                                              f.txtAlbedo.Text = "0.25"
+                                                              f.txtBowen.Text = "-0.5"
+                                                              f.txtRoughness.Text = "0.4"
+                                                              f.txtMinT.Text = "260"
+                                                              f.txtMaxT.Text = "300"
+                                                              f.txtMinWS.Text = "1.5"
+                                                              f.txtAnemometerHeight.Text = "12"
+                                                              f.btnOk.PerformClick()
+                                                          End Sub)
+        With Meteorology
+            Assert.Equal((True, 0.25, -0.5, 0.4, 260.0, 300.0, 1.5, 12.0), (.bManual, .dAlbedo, .dBowenRatio, .dRoughness, .dMinT, .dMaxT, .dMinWS, .dAnemometerHeight))
+        End With
+    End Sub
+
+    <Fact>
+    Public Sub ReceptorsDialogRoundsTheProbeDistanceAndStoresFlagpoleAndDistances()
+        DefinePointProject()
+        Receptors.dProbeDistance = 3000
+        modSetup.EnableDisableMenu()
+        Dim asked = UseDialog(Of frmReceptors)(Main.mnuReceptors, Sub(f)
+                                                                      f.txtDistanceToProbe.Text = "5010"
+                                                                      f.chkFlagpole.Checked = True
+                                                                      f.txtFlagpoleHeight.Text = "1.5"
+                                                                      f.chkDiscreteReceptors.Checked = True
+                                                                      f.cmbUnits.Text = DistanceUnits.meters.ToString
+                                                                      f.txtRec1.Text = "100"
+                                                                      f.txtRec2.Text = "250"
+                                                                      f.btnOk.PerformClick()
+                                                                  End Sub, DialogResult.Yes)
+        Assert.Contains("multiple of 25 m", Assert.Single(asked))
+        Assert.Equal(5000.0, Receptors.dProbeDistance)
+        Assert.Equal((True, 1.5, CByte(2)), (Receptors.bFlagpole, Receptors.dFlagpoleHeight, CByte(Receptors.iDiscreteReceptors)))
+        Assert.Equal({100.0, 250.0}, Receptors.dDistance)
+    End Sub
+
+    <Fact>
+    Public Sub TerrainDialogRefusesAnEmptyFileListAndStoresANedFile()
+        DefinePointProject()
+        Options.bUseTerrain = True
+        modSetup.EnableDisableMenu()
+        Dim sFile = Path.Combine(Path.GetTempPath(), "n40w080.tif")
+        UseDialog(Of frmTerrain)(Main.mnuTerrain, Sub(f)
+                                                      f.cmbFileFormat.Text = TerrainFileFormat.NED.ToString
+                                                      f.optSourceBaseHeightAERMAP.Checked = True
+                                                      f.txtX.Text = "500000"
+                                                      f.txtY.Text = "4500000"
+                                                      f.txtUTMZone.Text = "17"
+                                                      f.btnOk.PerformClick()
+                                                      Assert.True(f.Visible)
+                                                      Assert.False(InputDefined.bTerrain)
+                                                      f.txtTerrainFile.Text = sFile
+                                                      f.btnAdd.PerformClick()
+                                                      f.btnOk.PerformClick()
+                                                  End Sub)
+        With Terrain
+            Assert.Equal(("NED", 1S, sFile, True, 500000.0, 4500000.0, CByte(17)), (.sTerrainFormat, .iTerrainFiles, .sTerrainFiles(0), .bSourceBaseAERMAP, .dSourceX, .dSourceY, .iSourceUTM))
+        End With
+    End Sub
+
+    <Fact>
+    Public Sub ChemistryDialogRefusesPvmrmWithoutOzoneAndStoresOlm()
+        DefinePointProject()
+        modSetup.EnableDisableMenu()
+        UseDialog(Of frmChemistry)(Main.mnuChemistry, Sub(f)
+                                                          f.optPVMRM.Checked = True
+                                                          f.txtRatio.Text = "0.2"
+                                                          f.txtOzoneConcentration.Text = String.Empty
+                                                          f.btnOk.PerformClick()
+                                                          Assert.True(f.Visible)
+                                                          Assert.True(Chemistry.bNotUsed)
+                                                          f.optOLM.Checked = True
+                                                          f.txtOzoneConcentration.Text = "40"
+                                                          f.btnOk.PerformClick()
+                                                      End Sub)
+        With Chemistry
+            Assert.Equal((False, True, False, 0.2, 40.0), (.bNotUsed, .bOLM, .bPVMRM, .dNO2NOXRatio, .dOzoneConcentration))
+        End With
+        Assert.True(InputDefined.bChemistry)
+    End Sub
+
 End Class

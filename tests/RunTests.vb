@@ -42,4 +42,16 @@ Public Class RunTests
         Assert.Equal({"N", "5000", "N", "N", "0", "250", "310"}, answers.Skip(iProbe - 1).Take(7))
     End Sub
 
+    <Fact>
+    Public Sub OutputMenuShowsTheOutputFileText()
+        DefinePointProject()
+        Assert.Single(CloseDialogs(Sub()
+                                       modPrepareInput.PrepareInput()
+                                       Run()
+                                   End Sub))
+        Main.txtDisplay.Clear()
+        Assert.Empty(CloseDialogs(Sub() Main.mnuAerscreenOut.PerformClick()))
+        Assert.Equal(File.ReadAllText(Options.sOutputDirectory & "ae_ez.out"), Main.txtDisplay.Text)
+    End Sub
+
 End Class

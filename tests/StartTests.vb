@@ -83,4 +83,24 @@ Public Class StartTests
         Assert.Equal(AscW("e"c), Filter("e"c, False, False, True))
     End Sub
 
+    <Fact>
+    Public Sub NewProjectRestoresTheDefaultsAfterConfirmation()
+        DefinePointProject()
+        modSetup.EnableDisableMenu()
+        Main.txtDisplay.Text = "summary"
+        Assert.StartsWith("New project: ", Assert.Single(CloseDialogs(Sub() Main.mnuNewProject.PerformClick(), DialogResult.OK)))
+        Assert.Equal((String.Empty, False, False, 5000.0), (Options.sRunTitle, InputDefined.bOptions, InputDefined.bSource, Receptors.dProbeDistance))
+        Assert.Equal(String.Empty, Main.txtDisplay.Text)
+        Assert.Equal((True, False, False), (Main.mnuOptions.Enabled, Main.mnuSource.Enabled, Main.mnuMeteorology.Enabled))
+    End Sub
+
+    <Fact>
+    Public Sub ExitAsksForConfirmationAndCancelKeepsTheWindowOpen()
+        Dim f = Main
+        ' a window of its own, without showing it (Load and its licence gate stay out)
+        Assert.NotEqual(IntPtr.Zero, f.Handle)
+        Assert.Equal({"Exit: Are you sure you want to Exit the application ?"}, CloseDialogs(Sub() f.mnuExit.PerformClick(), DialogResult.Cancel))
+        Assert.False(f.IsDisposed)
+    End Sub
+
 End Class

@@ -66,16 +66,19 @@ Module TestSupport
                                    End Sub))
     End Sub
 
-    ''' <summary>Runs the action, closing every message box it opens; returns their captions.</summary>
-    Public Function CloseDialogs(ByVal job As Action) As List(Of String)
+    ''' <summary>
+    ''' Runs the action, closing every message box it opens (or answering it, when an answer is
+    ''' given); returns their captions and texts.
+    ''' </summary>
+    Public Function CloseDialogs(ByVal job As Action, Optional ByVal answer As DialogResult = DialogResult.None) As List(Of String)
         Dim captions As New List(Of String)
         Dim tmr As New Timer With {.Interval = 50}
         AddHandler tmr.Tick, Sub()
                                  For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                     If f.Modal Then
-                                         Dim fld = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
-                                         captions.Add(f.Text & If(fld Is Nothing, "", ": " & CStr(fld.GetValue(f))))
-                                         f.Close()
+                                     Dim fld = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+                                     If f.Modal AndAlso fld IsNot Nothing Then
+                                         captions.Add(f.Text & ": " & CStr(fld.GetValue(f)))
+                                         If answer = DialogResult.None Then f.Close() Else f.DialogResult = answer
                                      End If
                                  Next
                              End Sub
@@ -86,6 +89,31 @@ Module TestSupport
             tmr.Stop()
             tmr.Dispose()
         End Try
+        Return captions
+    End Function
+
+    ''' <summary>
+    ''' Clicks the menu item, which shows its dialog modally; once it shows, runs fill on it (fields
+    ''' set, OK clicked) and closes it if it is still open. Message boxes go as in CloseDialogs.
+    ''' </summary>
+    Public Function UseDialog(Of T As Form)(ByVal item As ToolStripItem, ByVal fill As Action(Of T), Optional ByVal answer As DialogResult = DialogResult.None) As List(Of String)
+        Dim failure As Exception = Nothing
+        Dim tmr As New Timer With {.Interval = 50}
+        AddHandler tmr.Tick, Sub()
+                                 Dim f = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
+                                 If f Is Nothing Then Return
+                                 tmr.Stop()
+                                 Try
+                                     fill(f)
+                                 Catch ex As Exception
+                                     failure = ex
+                                 End Try
+                                 If f.Visible Then f.Close()
+                             End Sub
+        tmr.Start()
+        Dim captions = CloseDialogs(Sub() item.PerformClick(), answer)
+        tmr.Dispose()
+        If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
         Return captions
     End Function
 
