@@ -65,7 +65,7 @@ Public Class InputTests
         modSetup.ApplyDefaultValues()
         modSetup.EnableDisableMenu()
         Main.txtDisplay.Clear()
-        UseDialog(Of frmOptions)(Main.mnuOptions, Sub(f)
+        UseDialog(Of frmOptions)(AddressOf Main.mnuOptions.PerformClick, Sub(f)
                                                       f.txtOutputDirectory.Text = Path.GetTempPath()
                                                       f.txtTitle.Text = "Options test"
                                                       f.cmbUnits.Text = Units.English.ToString
@@ -87,7 +87,7 @@ Public Class InputTests
     Public Sub MeteorologyDialogRefusesAMissingAersurfaceFileAndStoresTheManualSurface()
         DefinePointProject()
         modSetup.EnableDisableMenu()
-        UseDialog(Of frmMeteorology)(Main.mnuMeteorology, Sub(f)
+        UseDialog(Of frmMeteorology)(AddressOf Main.mnuMeteorology.PerformClick, Sub(f)
                                                               f.optAERSURFACE.Checked = True
                                                               f.txtAERSURFACE.Text = Path.Combine(Path.GetTempPath(), "missing.aersurface")
                                                               f.btnOk.PerformClick()
@@ -113,7 +113,7 @@ Public Class InputTests
         DefinePointProject()
         Receptors.dProbeDistance = 3000
         modSetup.EnableDisableMenu()
-        Dim asked = UseDialog(Of frmReceptors)(Main.mnuReceptors, Sub(f)
+        Dim asked = UseDialog(Of frmReceptors)(AddressOf Main.mnuReceptors.PerformClick, Sub(f)
                                                                       f.txtDistanceToProbe.Text = "5010"
                                                                       f.chkFlagpole.Checked = True
                                                                       f.txtFlagpoleHeight.Text = "1.5"
@@ -135,7 +135,7 @@ Public Class InputTests
         Options.bUseTerrain = True
         modSetup.EnableDisableMenu()
         Dim sFile = Path.Combine(Path.GetTempPath(), "n40w080.tif")
-        UseDialog(Of frmTerrain)(Main.mnuTerrain, Sub(f)
+        UseDialog(Of frmTerrain)(AddressOf Main.mnuTerrain.PerformClick, Sub(f)
                                                       f.cmbFileFormat.Text = TerrainFileFormat.NED.ToString
                                                       f.optSourceBaseHeightAERMAP.Checked = True
                                                       f.txtX.Text = "500000"
@@ -157,7 +157,7 @@ Public Class InputTests
     Public Sub ChemistryDialogRefusesPvmrmWithoutOzoneAndStoresOlm()
         DefinePointProject()
         modSetup.EnableDisableMenu()
-        UseDialog(Of frmChemistry)(Main.mnuChemistry, Sub(f)
+        UseDialog(Of frmChemistry)(AddressOf Main.mnuChemistry.PerformClick, Sub(f)
                                                           f.optPVMRM.Checked = True
                                                           f.txtRatio.Text = "0.2"
                                                           f.txtOzoneConcentration.Text = String.Empty

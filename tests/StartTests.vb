@@ -17,17 +17,9 @@ Public Class StartTests
         ' folder has no aez.dll to check.
         Aerscreen_Easy.My.MyProject.Forms.frmMain = Nothing
         Main.WindowState = FormWindowState.Maximized
-        Dim tmr As New Timer With {.Interval = 50}
-        AddHandler tmr.Tick, Sub()
-                                 For Each f In Application.OpenForms.OfType(Of frmR)().ToList()
-                                     f.btnClose.PerformClick()
-                                 Next
-                             End Sub
-        tmr.Start()
         Try
-            GetType(frmMain).Assembly.EntryPoint.Invoke(Nothing, {New String() {}})
+            UseDialog(Of frmR)(Sub() GetType(frmMain).Assembly.EntryPoint.Invoke(Nothing, {New String() {}}), Sub(f) f.btnClose.PerformClick())
         Finally
-            tmr.Dispose()
             ' takes the quit message that Application.Exit leaves, so later dialogs still wait
             Application.DoEvents()
         End Try

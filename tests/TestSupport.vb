@@ -93,10 +93,11 @@ Module TestSupport
     End Function
 
     ''' <summary>
-    ''' Clicks the menu item, which shows its dialog modally; once it shows, runs fill on it (fields
-    ''' set, OK clicked) and closes it if it is still open. Message boxes go as in CloseDialogs.
+    ''' Runs open (a menu click, say), which shows a dialog modally; once it shows, runs fill on it
+    ''' (fields set, OK clicked) and closes it if it is still open. Message boxes go as in
+    ''' CloseDialogs.
     ''' </summary>
-    Public Function UseDialog(Of T As Form)(ByVal item As ToolStripItem, ByVal fill As Action(Of T), Optional ByVal answer As DialogResult = DialogResult.None) As List(Of String)
+    Public Function UseDialog(Of T As Form)(ByVal open As Action, ByVal fill As Action(Of T), Optional ByVal answer As DialogResult = DialogResult.None) As List(Of String)
         Dim failure As Exception = Nothing
         Dim tmr As New Timer With {.Interval = 50}
         AddHandler tmr.Tick, Sub()
@@ -111,7 +112,7 @@ Module TestSupport
                                  If f.Visible Then f.Close()
                              End Sub
         tmr.Start()
-        Dim captions = CloseDialogs(Sub() item.PerformClick(), answer)
+        Dim captions = CloseDialogs(open, answer)
         tmr.Dispose()
         If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
         Return captions
