@@ -281,20 +281,20 @@ Public Class frmBuildingDownwash
 
             ' OrElse stops before CDbl when the box is blank, so an empty entry is reported rather
             ' than parsed.
-            If txtHeight.Text.Trim = String.Empty OrElse CDbl(txtHeight.Text) <= 0 Then
+            If txtHeight.Text.Trim = String.Empty OrElse Not IsNumeric(txtHeight.Text) OrElse CDbl(txtHeight.Text) <= 0 Then
                 smessage = "Insert a positive value for the building height."
                 errPrv.SetError(txtHeight, smessage)
             End If
 
             Dim bMax As Boolean = True
-            If txtMaximumDimension.Text.Trim = String.Empty OrElse CDbl(txtMaximumDimension.Text) <= 0 Then
+            If txtMaximumDimension.Text.Trim = String.Empty OrElse Not IsNumeric(txtMaximumDimension.Text) OrElse CDbl(txtMaximumDimension.Text) <= 0 Then
                 smessage = "Insert a positive value for the maximum dimension."
                 errPrv.SetError(txtMaximumDimension, smessage)
                 bMax = False
             End If
 
             Dim bMin As Boolean = True
-            If txtMinimumDimension.Text.Trim = String.Empty OrElse CDbl(txtMinimumDimension.Text) <= 0 Then
+            If txtMinimumDimension.Text.Trim = String.Empty OrElse Not IsNumeric(txtMinimumDimension.Text) OrElse CDbl(txtMinimumDimension.Text) <= 0 Then
                 smessage = "Insert a positive value for the minimum dimension."
                 errPrv.SetError(txtMinimumDimension, smessage)
                 bMin = False
@@ -310,7 +310,7 @@ Public Class frmBuildingDownwash
 
             ' Bounds are inclusive: 0 and 179 pass, 179.5 fails. Keep the tooltip text in step
             ' with these limits.
-            If txtAngleTrueNorth.Text.Trim = String.Empty OrElse
+            If txtAngleTrueNorth.Text.Trim = String.Empty OrElse Not IsNumeric(txtAngleTrueNorth.Text) OrElse
                CDbl(txtAngleTrueNorth.Text) < 0 OrElse
                CDbl(txtAngleTrueNorth.Text) > 179 Then
                 smessage = "The angle to true North must be within the interval [0,179]."
@@ -318,7 +318,7 @@ Public Class frmBuildingDownwash
             End If
 
             ' Both 0 and 360 are accepted.
-            If txtStackDirection.Text.Trim = String.Empty OrElse
+            If txtStackDirection.Text.Trim = String.Empty OrElse Not IsNumeric(txtStackDirection.Text) OrElse
                CDbl(txtStackDirection.Text) < 0 OrElse
                CDbl(txtStackDirection.Text) > 360 Then
                 smessage = "The stack direction must be within the interval [0,360]."
@@ -326,7 +326,7 @@ Public Class frmBuildingDownwash
             End If
 
             ' Zero is accepted here, unlike the other lengths.
-            If txtStackDistance.Text.Trim = String.Empty OrElse
+            If txtStackDistance.Text.Trim = String.Empty OrElse Not IsNumeric(txtStackDistance.Text) OrElse
                CDbl(txtStackDistance.Text) < 0 Then
                 smessage = "Insert a positive value for the stack distance."
                 errPrv.SetError(txtStackDistance, smessage)

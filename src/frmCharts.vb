@@ -100,7 +100,7 @@ Public Class frmCharts
             Chart1.Series.Clear()
             Chart1.Series.Add(ChartOptions(ChartType).YSeries.sName).ChartArea = "ChartArea1"
 
-            For i As Integer = 1 To (dX.GetUpperBound(0))
+            For i As Integer = 0 To (dX.GetUpperBound(0))
                 Chart1.Series(ChartOptions(ChartType).YSeries.sName).Points.AddXY(dX(i), dC(i))
                 MinY = Math.Min(MinY, dC(i))
                 MaxY = Math.Max(MaxY, dC(i))
@@ -108,20 +108,24 @@ Public Class frmCharts
                 MaxX = Math.Max(MaxX, dX(i))
             Next i
 
-            'apply suggested ranges for X axis
-            ChartOptions(ChartType).XAxis.Scale.rMin = MinX
-            ChartOptions(ChartType).XAxis.Scale.rMax = MaxX
-            m_Options.XAxisMinimum = MinX
-            m_Options.XAxisMaximum = MaxX
-            prgOptions.SelectedObject = m_Options
+            'apply suggested ranges for X axis (if undefined, otherwise use already-defined values)
+            If (ChartOptions(ChartType).XAxis.Scale.rMin = -999 Or ChartOptions(ChartType).XAxis.Scale.rMax = -999) Then
+                ChartOptions(ChartType).XAxis.Scale.rMin = MinX
+                ChartOptions(ChartType).XAxis.Scale.rMax = MaxX
+                m_Options.XAxisMinimum = MinX
+                m_Options.XAxisMaximum = MaxX
+                prgOptions.SelectedObject = m_Options
+            End If
             Call SetXAxis()
 
-            'apply suggested ranges for Y axis
-            ChartOptions(ChartType).YAxis.Scale.rMin = MinY
-            ChartOptions(ChartType).YAxis.Scale.rMax = MaxY
-            m_Options.YAxisMinimum = MinY
-            m_Options.YAxisMaximum = MaxY
-            prgOptions.SelectedObject = m_Options
+            'apply suggested ranges for Y axis (if undefined, otherwise use already-defined values)
+            If (ChartOptions(ChartType).YAxis.Scale.rMin = -999 Or ChartOptions(ChartType).YAxis.Scale.rMax = -999) Then
+                ChartOptions(ChartType).YAxis.Scale.rMin = MinY
+                ChartOptions(ChartType).YAxis.Scale.rMax = MaxY
+                m_Options.YAxisMinimum = MinY
+                m_Options.YAxisMaximum = MaxY
+                prgOptions.SelectedObject = m_Options
+            End If
             Call SetYAxis()
 
             Call SetYSeries()
@@ -178,7 +182,7 @@ Public Class frmCharts
             Chart1.Series.Clear()
             Chart1.Series.Add(ChartOptions(ChartType).YSeries.sName).ChartArea = "ChartArea1"
 
-            For i As Integer = 1 To (dX.GetUpperBound(0))
+            For i As Integer = 0 To (dX.GetUpperBound(0))
                 Chart1.Series(ChartOptions(ChartType).YSeries.sName).Points.AddXY(dX(i), dC(i))
                 MinY = Math.Min(MinY, dC(i))
                 MaxY = Math.Max(MaxY, dC(i))
@@ -186,12 +190,14 @@ Public Class frmCharts
                 MaxX = Math.Max(MaxX, dX(i))
             Next i
 
-            'apply suggested ranges for X axis
-            ChartOptions(ChartType).XAxis.Scale.rMin = MinX
-            ChartOptions(ChartType).XAxis.Scale.rMax = MaxX
-            m_Options.XAxisMinimum = MinX
-            m_Options.XAxisMaximum = MaxX
-            prgOptions.SelectedObject = m_Options
+            'apply suggested ranges for X axis (if undefined, otherwise use already-defined values)
+            If (ChartOptions(ChartType).XAxis.Scale.rMin = -999 Or ChartOptions(ChartType).XAxis.Scale.rMax = -999) Then
+                ChartOptions(ChartType).XAxis.Scale.rMin = MinX
+                ChartOptions(ChartType).XAxis.Scale.rMax = MaxX
+                m_Options.XAxisMinimum = MinX
+                m_Options.XAxisMaximum = MaxX
+                prgOptions.SelectedObject = m_Options
+            End If
             Call SetXAxis()
 
             'apply suggested ranges for Y axis (if undefined, otherwise use already-defined values)
@@ -295,12 +301,14 @@ Public Class frmCharts
             'plot a little beyond the range
             MaxY = (Int(MaxY / 10) + 1) * 10
 
-            'apply suggested ranges for X axis
-            ChartOptions(ChartType).XAxis.Scale.rMin = MinX
-            ChartOptions(ChartType).XAxis.Scale.rMax = MaxX
-            m_Options.XAxisMinimum = MinX
-            m_Options.XAxisMaximum = MaxX
-            prgOptions.SelectedObject = m_Options
+            'apply suggested ranges for X axis (if undefined, otherwise use already-defined values)
+            If (ChartOptions(ChartType).XAxis.Scale.rMin = -999 Or ChartOptions(ChartType).XAxis.Scale.rMax = -999) Then
+                ChartOptions(ChartType).XAxis.Scale.rMin = MinX
+                ChartOptions(ChartType).XAxis.Scale.rMax = MaxX
+                m_Options.XAxisMinimum = MinX
+                m_Options.XAxisMaximum = MaxX
+                prgOptions.SelectedObject = m_Options
+            End If
             Call SetXAxis()
 
             'apply suggested ranges for Y axis (if undefined, otherwise use already-defined values)
@@ -550,7 +558,7 @@ Public Class frmCharts
                 crAxis.Minimum = CDbl(ChartOptions(ChartType).Y2Axis.Scale.rMin)
                 crAxis.Maximum = CDbl(ChartOptions(ChartType).Y2Axis.Scale.rMax)
             End If
-            If ChartOptions(ChartType).XAxis.Scale.dInterval > 0 Then crAxis.Interval = CDbl(ChartOptions(ChartType).XAxis.Scale.dInterval)
+            If ChartOptions(ChartType).Y2Axis.Scale.dInterval > 0 Then crAxis.Interval = CDbl(ChartOptions(ChartType).Y2Axis.Scale.dInterval)
 
             crAxis.LineColor = Color.FromArgb(ChartOptions(ChartType).Y2Axis.LineColor.R, ChartOptions(ChartType).Y2Axis.LineColor.G, ChartOptions(ChartType).Y2Axis.LineColor.B)
             crAxis.LineWidth = ChartOptions(ChartType).Y2Axis.iLineWidth

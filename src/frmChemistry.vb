@@ -169,11 +169,11 @@ Public Class frmChemistry
 
         If optOLM.Checked Or optPVMRM.Checked Then
             ' OrElse stops before CDbl when the box is blank.
-            If txtRatio.Text.Trim = String.Empty OrElse CDbl(txtRatio.Text) < 0 OrElse CDbl(txtRatio.Text) > 1 Then
+            If txtRatio.Text.Trim = String.Empty OrElse Not IsNumeric(txtRatio.Text) OrElse CDbl(txtRatio.Text) < 0 OrElse CDbl(txtRatio.Text) > 1 Then
                 sError = "Insert a value between 0 and 1 for the NO2/NOX ratio."
                 errPrv.SetError(txtRatio, sError)
             End If
-            If txtOzoneConcentration.Text.Trim = String.Empty OrElse CDbl(txtOzoneConcentration.Text) <= 0 Then
+            If txtOzoneConcentration.Text.Trim = String.Empty OrElse Not IsNumeric(txtOzoneConcentration.Text) OrElse CDbl(txtOzoneConcentration.Text) <= 0 Then
                 sError = "Insert a positive value for the ozone concentration."
                 errPrv.SetError(txtOzoneConcentration, sError)
             End If

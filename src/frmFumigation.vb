@@ -10,9 +10,9 @@ Public Class frmFumigation
             chkShorelineFumigation.Checked = Fumigation.bShorelineFumigation
             ' Ticked only when shoreline fumigation and a specific direction were both saved.
             chkSpecificDirection.Checked = Fumigation.bShorelineFumigation And Fumigation.bShorelineDirection
-            ' Nothing for a Double is 0, so a stored value of 0 leaves the box empty; this also
-            ' hides a saved direction of 0.
-            If Fumigation.dShorelineDirection <> Nothing Then txtDirectionShoreline.Text = Fumigation.dShorelineDirection.ToString
+            ' Nothing for a Double is 0, so a stored value of 0 leaves the box empty, unless a
+            ' specific direction (0 is one) was saved.
+            If Fumigation.dShorelineDirection <> Nothing Or Fumigation.bShorelineDirection Then txtDirectionShoreline.Text = Fumigation.dShorelineDirection.ToString
             If Fumigation.dShorelineDistance <> Nothing Then txtDistanceShoreline.Text = Fumigation.dShorelineDistance.ToString
             grpShorelineFumigation.Enabled = Fumigation.bShorelineFumigation
             txtDirectionShoreline.Enabled = Fumigation.bShorelineDirection

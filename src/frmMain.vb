@@ -504,17 +504,20 @@ Public Class frmMain
 
     End Sub
     ''' <summary>
-    ''' This runs on a worker thread. The strips disabled here are re-enabled in RunWorkerCompleted
-    ''' whatever the outcome.
+    ''' This runs on a worker thread, which may not touch the form's controls: the strips and the
+    ''' simulation are handed to the form's thread with Invoke. The strips disabled here are
+    ''' re-enabled in RunWorkerCompleted whatever the outcome.
     ''' </summary>
     Private Sub oWorker_Dowork(ByVal sender As Object, ByVal e As DoWorkEventArgs) Handles oWorker.DoWork
-        mnuStrip.Enabled = False
-        tooStrip.Enabled = False
+        Me.Invoke(Sub()
+                      mnuStrip.Enabled = False
+                      tooStrip.Enabled = False
+                  End Sub)
         If oWorker.CancellationPending Then
             e.Cancel = True
             Exit Sub
         End If
-        LaunchSimulation()
+        Me.Invoke(New MethodInvoker(AddressOf LaunchSimulation))
     End Sub
     ''' <summary>
     ''' LaunchSimulation catches and reports its own exceptions. Those failures therefore arrive
@@ -715,6 +718,8 @@ Public Class frmMain
                 StartEXE(sBATAdd, sEXE, Options.sOutputDirectory, sErrMsg, sOutput)
             End If
             Me.Cursor = Cursors.Default
+            ' A run that failed to start or wrote errors is reported, not shown as done.
+            If sErrMsg <> String.Empty Then Throw New Exception(sErrMsg)
 
             txtDisplay.Text &= "Simulation terminated ..." & vbCrLf
             UpdateStatusLabel("Simulation terminated.", True)
@@ -922,8 +927,8 @@ Public Class frmMain
             sr.Close()
             er.Close()
 
-            ' If the process has not yet exited, ExitTime throws. The catch then fills sErr, and
-            ' the text box gets no ending time.
+            ' The streams may close before the process has exited, and ExitTime throws until it has.
+            p.WaitForExit()
             txtDisplay.Text &= "Ending time: " & p.ExitTime.ToString & vbCrLf
             p.Close()
 
@@ -1009,7 +1014,9 @@ Public Class frmMain
 
     Private Sub mnuAermapOut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAermapOut.Click
         grdDisplay.Visible = False
-        Dim sFile As String = Options.sOutputDirectory & "aermap1.out"
+        ' Either aermap.out or aermap1.out enables the item (ManageMenuOutput).
+        Dim sFile As String = Options.sOutputDirectory & "aermap.out"
+        If Not System.IO.File.Exists(sFile) Then sFile = Options.sOutputDirectory & "aermap1.out"
         ShowFile(sFile)
         UpdateStatusLabel("aermap.out", True)
     End Sub
@@ -1102,8 +1109,8 @@ Public Class frmMain
 
     End Sub
     ''' <summary>
-    ''' Dispatches on sType. A missing file or an unknown sType returns without touching bErr, so
-    ''' the caller keeps its False and shows the grid with whatever it held before.
+    ''' Dispatches on sType. A missing file sets bErr, so the caller hides the grid. An unknown
+    ''' sType returns without touching bErr, so the caller keeps its False.
     ''' </summary>
     Private Sub CreateGrid(ByVal sFile As String, ByVal sType As String, ByRef bErr As Boolean)
         'description  : display inp file in data grid view
@@ -1116,6 +1123,7 @@ Public Class frmMain
         Try
             If Not IO.File.Exists(sFile) Then
                 modUtilities.IssueErrorMessage("File does not exist." & vbCrLf & sFile)
+                bErr = True
                 Exit Sub
             End If
 

@@ -311,13 +311,13 @@ Public Class frmMeteorology
         sErr = Nothing
 
         'Check that anemometer height is a number
-        If Me.txtAnemometerHeight.Text.Trim = String.Empty OrElse Me.txtAnemometerHeight.Text <= 0 Then
+        If Me.txtAnemometerHeight.Text.Trim = String.Empty OrElse Not IsNumeric(Me.txtAnemometerHeight.Text) OrElse Me.txtAnemometerHeight.Text <= 0 Then
             sErr = "Insert a positive number."
             errPrv.SetError(Me.txtAnemometerHeight, sErr)
         End If
 
         'Check that minimum wind speed is a number
-        If Me.txtMinWS.Text.Trim = String.Empty OrElse Me.txtMinWS.Text <= 0 Then
+        If Me.txtMinWS.Text.Trim = String.Empty OrElse Not IsNumeric(Me.txtMinWS.Text) OrElse Me.txtMinWS.Text <= 0 Then
             sErr = "Insert a positive number."
             errPrv.SetError(Me.txtMinWS, sErr)
         End If
@@ -326,35 +326,35 @@ Public Class frmMeteorology
         ' checked here.
         If Me.optManually.Checked Then
             ' The limits match the tooltip: 0.001 to 2 m, with both ends allowed.
-            If Me.txtRoughness.Text.Trim = String.Empty OrElse Me.txtRoughness.Text < 0.001 OrElse Me.txtRoughness.Text > 2.0 Then
+            If Me.txtRoughness.Text.Trim = String.Empty OrElse Not IsNumeric(Me.txtRoughness.Text) OrElse Me.txtRoughness.Text < 0.001 OrElse Me.txtRoughness.Text > 2.0 Then
                 sErr = "Insert a number between 0.001 and 2."
                 errPrv.SetError(Me.txtRoughness, sErr)
             End If
 
-            If Me.txtAlbedo.Text.Trim = String.Empty OrElse Me.txtAlbedo.Text < 0.0 OrElse Me.txtAlbedo.Text > 1.0 Then
+            If Me.txtAlbedo.Text.Trim = String.Empty OrElse Not IsNumeric(Me.txtAlbedo.Text) OrElse Me.txtAlbedo.Text < 0.0 OrElse Me.txtAlbedo.Text > 1.0 Then
                 sErr = "Insert a number between 0 and 1."
                 errPrv.SetError(Me.txtAlbedo, sErr)
             End If
 
-            If Me.txtBowen.Text.Trim = String.Empty OrElse Me.txtBowen.Text < -10.0 OrElse Me.txtBowen.Text > 10.0 Then
+            If Me.txtBowen.Text.Trim = String.Empty OrElse Not IsNumeric(Me.txtBowen.Text) OrElse Me.txtBowen.Text < -10.0 OrElse Me.txtBowen.Text > 10.0 Then
                 sErr = "Insert a number between -10 and 10."
                 errPrv.SetError(Me.txtBowen, sErr)
             End If
         End If
 
         'Check that minimum and maximum temperatures are numbers
-        If Me.txtMinT.Text.Trim = String.Empty OrElse Me.txtMinT.Text < 183.0 OrElse Me.txtMinT.Text > 331.0 Then
+        If Me.txtMinT.Text.Trim = String.Empty OrElse Not IsNumeric(Me.txtMinT.Text) OrElse Me.txtMinT.Text < 183.0 OrElse Me.txtMinT.Text > 331.0 Then
             sErr = "Insert a reasonable value."
             errPrv.SetError(Me.txtMinT, sErr)
         End If
 
-        If Me.txtMaxT.Text.Trim = String.Empty OrElse Me.txtMaxT.Text < 183.0 OrElse Me.txtMaxT.Text > 331.0 Then
+        If Me.txtMaxT.Text.Trim = String.Empty OrElse Not IsNumeric(Me.txtMaxT.Text) OrElse Me.txtMaxT.Text < 183.0 OrElse Me.txtMaxT.Text > 331.0 Then
             sErr = "Insert a reasonable value."
             errPrv.SetError(Me.txtMaxT, sErr)
         End If
 
         'Maximum T must be greater than minimum T
-        If Me.txtMinT.Text.Trim <> String.Empty AndAlso Me.txtMaxT.Text.Trim <> String.Empty Then
+        If IsNumeric(Me.txtMinT.Text) AndAlso IsNumeric(Me.txtMaxT.Text) Then
             If CDbl(Me.txtMinT.Text) > CDbl(Me.txtMaxT.Text) Then
                 sErr = "Maximum T must be greater than minimum T."
                 errPrv.SetError(Me.txtMaxT, sErr)
@@ -400,13 +400,15 @@ Public Class frmMeteorology
         'Only once the form is loaded
         If Not bLoaded Then Exit Sub
 
+        ' A stored text that matches no item leaves a combo without a selection (-1): there is
+        ' then no table value to look up.
+        If Me.cmbSeason.SelectedIndex < 0 Or Me.cmbSurfaceProfile.SelectedIndex < 0 Or Me.cmbMoistureProfile.SelectedIndex < 0 Then Exit Sub
         'Get the index from the ComboBox
         bSeasonIndex = Me.cmbSeason.SelectedIndex
         bRoughIndex = Me.cmbSurfaceProfile.SelectedIndex
         bMoistureIndex = Me.cmbMoistureProfile.SelectedIndex
         ' Rows of the roughness and albedo tables follow the order of sSurface, and columns follow
-        ' the order of sSeasons. Both combos must have a selection here, so SelectedIndex is 0 or
-        ' more.
+        ' the order of sSeasons.
         Me.txtRoughness.Text = dRoughnessValues(bRoughIndex, bSeasonIndex).ToString()
         Me.txtAlbedo.Text = dAlbedoValues(bRoughIndex, bSeasonIndex).ToString
         ' The Bowen table holds one block of rows per moisture profile, and each block has one row

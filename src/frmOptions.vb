@@ -156,15 +156,16 @@ Public Class frmOptions
         End If
 
         'check the population
+        Dim iPopulation As Integer
         If cmbLandUse.Text = LandUse.Urban.ToString Then
-            If txtPopulation.Text.Trim() = String.Empty OrElse CInt(txtPopulation.Text) < 100 Then
+            If Not Integer.TryParse(txtPopulation.Text, iPopulation) OrElse iPopulation <= 100 Then
                 errMsg = "Specify a value > 100 for population."
                 errPrv.SetError(txtPopulation, errMsg)
             End If
         Else
-            ' For rural land use an empty population becomes "0", so the CInt conversion when
-            ' saving always gets a number.
-            If txtPopulation.Text.Trim() = String.Empty Then txtPopulation.Text = "0"
+            ' For rural land use an empty (or non-integer) population becomes "0", so the CInt
+            ' conversion when saving always gets a number.
+            If Not Integer.TryParse(txtPopulation.Text, iPopulation) Then txtPopulation.Text = "0"
         End If
 
         ' Each failed check overwrites errMsg, so it ends up holding only the last message; its

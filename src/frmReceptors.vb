@@ -216,6 +216,8 @@ Public Class frmReceptors
                          "changed to the closest multiple of 25 m." & Chr(13) & Chr(10) & _
                          "Do you want to continue ?", "AERSCREEN Easy", _
                          MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then Exit Sub
+                ' The rounded value (0 below 25 m) is checked again against the other limits.
+                If Not bCheckInput() Then Exit Sub
             End If
             ' Saves receptors data in global variables.
             Receptors.bFlagpole = chkFlagpole.Checked
@@ -296,7 +298,7 @@ Public Class frmReceptors
         ' Checks input.
         Dim sMsg As String = Nothing
         ' Check minimum distance to ambient air field.
-        If txtMinimumDistance.Text.Trim = String.Empty Then
+        If txtMinimumDistance.Text.Trim = String.Empty OrElse Not IsNumeric(txtMinimumDistance.Text) Then
             sMsg = "Insert a non-negative value for the minimum distance to ambient air."
             errPrv.SetError(txtMinimumDistance, sMsg)
         ElseIf Source.sSourceType <> Sources.VOLUME.ToString Then
@@ -314,19 +316,19 @@ Public Class frmReceptors
             End If
         End If
         ' Checks probe distance specified by the user
-        If txtDistanceToProbe.Text.Trim = String.Empty OrElse CDbl(txtDistanceToProbe.Text) <= 0 Then
+        If txtDistanceToProbe.Text.Trim = String.Empty OrElse Not IsNumeric(txtDistanceToProbe.Text) OrElse CDbl(txtDistanceToProbe.Text) <= 0 Then
             sMsg = "Insert a positive value for the maximum distance to probe."
             errPrv.SetError(txtDistanceToProbe, sMsg)
         End If
         ' Verifies that the distance to probe value is greater than the minimum distance to ambient air.
-        If txtDistanceToProbe.Text.Trim <> String.Empty AndAlso _
-           txtMinimumDistance.Text.Trim <> String.Empty AndAlso CDbl(txtDistanceToProbe.Text) <= CDbl(txtMinimumDistance.Text) Then
+        If IsNumeric(txtDistanceToProbe.Text) AndAlso _
+           IsNumeric(txtMinimumDistance.Text) AndAlso CDbl(txtDistanceToProbe.Text) <= CDbl(txtMinimumDistance.Text) Then
             sMsg = "The maximum distance to probe must be greater than the minimum distance to ambient air."
             errPrv.SetError(txtDistanceToProbe, sMsg)
         End If
         ' Check flagpole height.
         If chkFlagpole.Checked Then
-            If txtFlagpoleHeight.Text.Trim = String.Empty OrElse CDbl(txtFlagpoleHeight.Text) <= 0 Then
+            If txtFlagpoleHeight.Text.Trim = String.Empty OrElse Not IsNumeric(txtFlagpoleHeight.Text) OrElse CDbl(txtFlagpoleHeight.Text) <= 0 Then
                 sMsg = "Insert a positive value for the flagpole height."
                 errPrv.SetError(txtFlagpoleHeight, sMsg)
             End If
@@ -353,10 +355,11 @@ Public Class frmReceptors
     ''' </summary>
     Private Sub CheckDiscreteReceptor(ByVal oTxt As TextBox, ByRef sMsg As String)
         ' Checks distance of discrete receptor.
-        If oTxt.Text.Trim <> String.Empty Then
+        ' Without numeric minimum and maximum distances (already marked) there is nothing to compare.
+        If oTxt.Text.Trim <> String.Empty AndAlso IsNumeric(txtMinimumDistance.Text) AndAlso IsNumeric(txtDistanceToProbe.Text) Then
             ' The entry is converted to meters with the selected unit before it is compared with
             ' the minimum and maximum distances. For example, 3 in kilometers is compared as 3000.
-            If CDbl(oTxt.Text) * dCnv(cmbUnits.SelectedIndex) < CDbl(txtMinimumDistance.Text) OrElse _
+            If Not IsNumeric(oTxt.Text) OrElse CDbl(oTxt.Text) * dCnv(cmbUnits.SelectedIndex) < CDbl(txtMinimumDistance.Text) OrElse _
                 CDbl(oTxt.Text) * dCnv(cmbUnits.SelectedIndex) > CDbl(txtDistanceToProbe.Text) Then
                 sMsg = "Insert a value between the minimum and the maximum distance."
                 errPrv.SetError(oTxt, sMsg)

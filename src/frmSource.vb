@@ -227,11 +227,10 @@ Public Class frmSource
             Case 0, 1, 2 'point, point cap, point hor
                 txtStackHeight.Enabled = True
                 txtStackDiameter.Enabled = True
-                ' For point types the temperature boxes follow the option stored in Source, not
-                ' the current combo selection. The combo's own handler updates them when the user
-                ' changes the option.
-                txtStackTemperature.Enabled = Source.sStackTemperatureOption = StackTemperatureOptions.EmissionTemperature.ToString
-                txtTemperatureDifference.Enabled = Source.sStackTemperatureOption = StackTemperatureOptions.TemperatureDifference.ToString
+                ' For point types the temperature boxes follow the current combo selection, as the
+                ' combo's own handler does when the user changes the option.
+                txtStackTemperature.Enabled = (cmbTemperatureOptions.SelectedIndex = 0)
+                txtTemperatureDifference.Enabled = (cmbTemperatureOptions.SelectedIndex = 2)
                 txtStackExitVelocity.Enabled = optExitVelocity.Checked
                 txtFlowRate.Enabled = optFlowRate.Checked
                 txtTotalHeatReleaseRate.Enabled = False
@@ -480,19 +479,19 @@ Public Class frmSource
         Dim emessage As String = Nothing
         'common part
         'emission rate
-        If Trim(txtEmissionRate.Text) = String.Empty OrElse CDbl(txtEmissionRate.Text) <= 0 Then
+        If Trim(txtEmissionRate.Text) = String.Empty OrElse Not IsNumeric(txtEmissionRate.Text) OrElse CDbl(txtEmissionRate.Text) <= 0 Then
             emessage = "Insert a positive value for the emission rate."
             errPrv.SetError(txtEmissionRate, emessage)
         End If
         Select Case iSource
             Case 0, 1, 2 'point, point cap, point hor
                 'stack height
-                If (txtStackHeight.Text.Trim = String.Empty) OrElse CDbl(txtStackHeight.Text) <= 0 Then
+                If (txtStackHeight.Text.Trim = String.Empty) OrElse Not IsNumeric(txtStackHeight.Text) OrElse CDbl(txtStackHeight.Text) <= 0 Then
                     emessage = "Insert a positive value for the stack height."
                     errPrv.SetError(txtStackHeight, emessage)
                 End If
                 'stack diameter
-                If (txtStackDiameter.Text.Trim = String.Empty) OrElse CDbl(txtStackDiameter.Text) <= 0 Then
+                If (txtStackDiameter.Text.Trim = String.Empty) OrElse Not IsNumeric(txtStackDiameter.Text) OrElse CDbl(txtStackDiameter.Text) <= 0 Then
                     emessage = "Insert a positive value for the stack diameter."
                     errPrv.SetError(txtStackDiameter, emessage)
                 End If
@@ -500,7 +499,7 @@ Public Class frmSource
                 If cmbTemperatureOptions.SelectedIndex = 0 Then
                     ' Only the box of the selected temperature option is checked. Option 1,
                     ' ambient temperature, needs no value.
-                    If (txtStackTemperature.Text.Trim = String.Empty) OrElse CDbl(txtStackTemperature.Text) <= 0 Then
+                    If (txtStackTemperature.Text.Trim = String.Empty) OrElse Not IsNumeric(txtStackTemperature.Text) OrElse CDbl(txtStackTemperature.Text) <= 0 Then
                         emessage = "Insert a positive value for the stack temperature."
                         errPrv.SetError(txtStackTemperature, emessage)
                     ElseIf (Options.sUnits = Units.Metric.ToString And CDbl(txtStackTemperature.Text) <= 273.15) Then
@@ -510,38 +509,38 @@ Public Class frmSource
                 End If
                 'temp difference
                 If cmbTemperatureOptions.SelectedIndex = 2 Then
-                    If (txtTemperatureDifference.Text.Trim = String.Empty) OrElse CDbl(txtTemperatureDifference.Text) <= 0 Then
+                    If (txtTemperatureDifference.Text.Trim = String.Empty) OrElse Not IsNumeric(txtTemperatureDifference.Text) OrElse CDbl(txtTemperatureDifference.Text) <= 0 Then
                         emessage = "Insert a positive value for the temperature difference."
                         errPrv.SetError(txtTemperatureDifference, emessage)
                     End If
                 End If
                 'exit velocity
                 If optExitVelocity.Checked Then
-                    If (txtStackExitVelocity.Text.Trim = String.Empty) OrElse CDbl(txtStackExitVelocity.Text) <= 0 Then
+                    If (txtStackExitVelocity.Text.Trim = String.Empty) OrElse Not IsNumeric(txtStackExitVelocity.Text) OrElse CDbl(txtStackExitVelocity.Text) <= 0 Then
                         emessage = "Insert a positive value for the stack exit velocity."
                         errPrv.SetError(txtStackExitVelocity, emessage)
                     End If
                 End If
                 'flowrate
                 If optFlowRate.Checked Then
-                    If (txtFlowRate.Text.Trim = String.Empty) OrElse CDbl(txtFlowRate.Text) <= 0 Then
+                    If (txtFlowRate.Text.Trim = String.Empty) OrElse Not IsNumeric(txtFlowRate.Text) OrElse CDbl(txtFlowRate.Text) <= 0 Then
                         emessage = "Insert a positive value for the stack flow rate."
                         errPrv.SetError(txtFlowRate, emessage)
                     End If
                 End If
             Case 3 'flare
                 'stack height
-                If (txtStackHeight.Text.Trim = String.Empty) OrElse CDbl(txtStackHeight.Text) <= 0 Then
+                If (txtStackHeight.Text.Trim = String.Empty) OrElse Not IsNumeric(txtStackHeight.Text) OrElse CDbl(txtStackHeight.Text) <= 0 Then
                     emessage = "Insert a positive value for the stack height."
                     errPrv.SetError(txtStackHeight, emessage)
                 End If
                 'heatrate
-                If (txtTotalHeatReleaseRate.Text.Trim = String.Empty) OrElse CDbl(txtTotalHeatReleaseRate.Text) <= 0 Then
+                If (txtTotalHeatReleaseRate.Text.Trim = String.Empty) OrElse Not IsNumeric(txtTotalHeatReleaseRate.Text) OrElse CDbl(txtTotalHeatReleaseRate.Text) <= 0 Then
                     emessage = "Insert a positive value for the total heat released."
                     errPrv.SetError(txtTotalHeatReleaseRate, emessage)
                 End If
                 'heat loss
-                If (txtHeatLossFraction.Text.Trim = String.Empty) OrElse CDbl(txtHeatLossFraction.Text) < 0 OrElse CDbl(txtHeatLossFraction.Text) >= 1 Then
+                If (txtHeatLossFraction.Text.Trim = String.Empty) OrElse Not IsNumeric(txtHeatLossFraction.Text) OrElse CDbl(txtHeatLossFraction.Text) < 0 OrElse CDbl(txtHeatLossFraction.Text) >= 1 Then
                     ' The accepted range is 0 up to but not including 1. For example, 0 and 0.55
                     ' pass, while 1 fails.
                     emessage = "Insert a non negative value smaller than 1."
@@ -549,54 +548,54 @@ Public Class frmSource
                 End If
             Case 4 'volume
                 'central height
-                If (txtCenterVolumeHeight.Text.Trim = String.Empty) OrElse CDbl(txtCenterVolumeHeight.Text) <= 0 Then
+                If (txtCenterVolumeHeight.Text.Trim = String.Empty) OrElse Not IsNumeric(txtCenterVolumeHeight.Text) OrElse CDbl(txtCenterVolumeHeight.Text) <= 0 Then
                     emessage = "Insert a positive value for the center volume height."
                     errPrv.SetError(txtCenterVolumeHeight, emessage)
                 End If
                 'initial lateral dimension
-                If (txtInitialLateralDimension.Text.Trim = String.Empty) OrElse CDbl(txtInitialLateralDimension.Text) <= 0 Then
+                If (txtInitialLateralDimension.Text.Trim = String.Empty) OrElse Not IsNumeric(txtInitialLateralDimension.Text) OrElse CDbl(txtInitialLateralDimension.Text) <= 0 Then
                     emessage = "Insert a positive value for the initial lateral dimension."
                     errPrv.SetError(txtInitialLateralDimension, emessage)
                 End If
                 'initial vert diemsnion
-                If (txtInitialVerticalDimension.Text.Trim = String.Empty) OrElse CDbl(txtInitialVerticalDimension.Text) <= 0 Then
+                If (txtInitialVerticalDimension.Text.Trim = String.Empty) OrElse Not IsNumeric(txtInitialVerticalDimension.Text) OrElse CDbl(txtInitialVerticalDimension.Text) <= 0 Then
                     emessage = "Insert a positive value for the initial vertical dimension."
                     errPrv.SetError(txtInitialVerticalDimension, emessage)
                 End If
             Case 5 'area
                 'initial vert dimension
-                If (txtInitialVerticalDimension.Text.Trim = String.Empty) OrElse CDbl(txtInitialVerticalDimension.Text) <= 0 Then
+                If (txtInitialVerticalDimension.Text.Trim = String.Empty) OrElse Not IsNumeric(txtInitialVerticalDimension.Text) OrElse CDbl(txtInitialVerticalDimension.Text) <= 0 Then
                     emessage = "Insert a positive value for the initial vertical dimension."
                     errPrv.SetError(txtInitialVerticalDimension, emessage)
                 End If
                 'release height
-                If (txtReleaseHeight.Text.Trim = String.Empty) OrElse CDbl(txtReleaseHeight.Text) <= 0 Then
+                If (txtReleaseHeight.Text.Trim = String.Empty) OrElse Not IsNumeric(txtReleaseHeight.Text) OrElse CDbl(txtReleaseHeight.Text) <= 0 Then
                     emessage = "Insert a positive value for the release height."
                     errPrv.SetError(txtReleaseHeight, emessage)
                 End If
                 'first size
-                If (txtFirstSize.Text.Trim = String.Empty) OrElse CDbl(txtFirstSize.Text) <= 0 Then
+                If (txtFirstSize.Text.Trim = String.Empty) OrElse Not IsNumeric(txtFirstSize.Text) OrElse CDbl(txtFirstSize.Text) <= 0 Then
                     emessage = "Insert a positive value for the first size."
                     errPrv.SetError(txtFirstSize, emessage)
                 End If
                 'second size
-                If (txtSecondSize.Text.Trim = String.Empty) OrElse CDbl(txtSecondSize.Text) <= 0 Then
+                If (txtSecondSize.Text.Trim = String.Empty) OrElse Not IsNumeric(txtSecondSize.Text) OrElse CDbl(txtSecondSize.Text) <= 0 Then
                     emessage = "Insert a positive value for the second size."
                     errPrv.SetError(txtSecondSize, emessage)
                 End If
             Case 6 'area circ
                 'initial vert dimension
-                If (txtInitialVerticalDimension.Text.Trim = String.Empty) OrElse CDbl(txtInitialVerticalDimension.Text) <= 0 Then
+                If (txtInitialVerticalDimension.Text.Trim = String.Empty) OrElse Not IsNumeric(txtInitialVerticalDimension.Text) OrElse CDbl(txtInitialVerticalDimension.Text) <= 0 Then
                     emessage = "Insert a positive value for the initial vertical dimension."
                     errPrv.SetError(txtInitialVerticalDimension, emessage)
                 End If
                 'release height
-                If (txtReleaseHeight.Text.Trim = String.Empty) OrElse CDbl(txtReleaseHeight.Text) <= 0 Then
+                If (txtReleaseHeight.Text.Trim = String.Empty) OrElse Not IsNumeric(txtReleaseHeight.Text) OrElse CDbl(txtReleaseHeight.Text) <= 0 Then
                     emessage = "Insert a positive value for the release height."
                     errPrv.SetError(txtReleaseHeight, emessage)
                 End If
                 'radius
-                If (txtRadius.Text.Trim = String.Empty) OrElse CDbl(txtRadius.Text) <= 0 Then
+                If (txtRadius.Text.Trim = String.Empty) OrElse Not IsNumeric(txtRadius.Text) OrElse CDbl(txtRadius.Text) <= 0 Then
                     emessage = "Insert a positive value for the radius."
                     errPrv.SetError(txtRadius, emessage)
                 End If

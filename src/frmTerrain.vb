@@ -308,9 +308,9 @@ Public Class frmTerrain
             For i = 0 To iLevelsIn - 1
                 ListViewMakeRow(lstTerrainFiles, Terrain.sTerrainFiles(i))
             Next i
-            ' This takes the last three characters of the first stored path as they are, e.g.
-            ' "C:\t\a.tif" gives "tif". Later adds are compared against it.
-            sExtOld = Terrain.sTerrainFiles(0).Substring(Terrain.sTerrainFiles(0).Length - 3)
+            ' This takes the last three characters of the first stored path in lower case, as
+            ' bCheckLevel does, e.g. "C:\t\a.TIF" gives "tif". Later adds are compared against it.
+            sExtOld = Terrain.sTerrainFiles(0).Substring(Terrain.sTerrainFiles(0).Length - 3).ToLower
             btnRemoveAll.Enabled = True
             btnRemove.Enabled = True
         End If
@@ -569,8 +569,8 @@ Public Class frmTerrain
         ' Source base height
         '
         If optSourceBaseHeightManually.Checked Then
-            ' OrElse keeps CDbl away from empty text. Non-numeric text still makes CDbl throw.
-            If txtSourceBaseHeight.Text.Trim = String.Empty OrElse CDbl(txtSourceBaseHeight.Text) < 0 Then
+            ' OrElse keeps CDbl away from empty or non-numeric text.
+            If txtSourceBaseHeight.Text.Trim = String.Empty OrElse Not IsNumeric(txtSourceBaseHeight.Text) OrElse CDbl(txtSourceBaseHeight.Text) < 0 Then
                 sError = "Insert a non-negative value for the source base height."
                 errPrv.SetError(txtSourceBaseHeight, sError)
             End If
@@ -580,25 +580,25 @@ Public Class frmTerrain
         '
         If Options.sCoordinateType = CoordinateTypes.LATLON.ToString Then
             ' Both bounds are inclusive, so -180 and +180 are accepted.
-            If txtX.Text.Trim = String.Empty OrElse CDbl(txtX.Text) < -180 OrElse CDbl(txtX.Text) > +180 Then
+            If txtX.Text.Trim = String.Empty OrElse Not IsNumeric(txtX.Text) OrElse CDbl(txtX.Text) < -180 OrElse CDbl(txtX.Text) > +180 Then
                 sError = "Insert a value between -180 and +180 for longitude."
                 errPrv.SetError(txtX, sError)
             End If
-            If txtY.Text.Trim = String.Empty OrElse CDbl(txtY.Text) < -90 OrElse CDbl(txtY.Text) > +90 Then
+            If txtY.Text.Trim = String.Empty OrElse Not IsNumeric(txtY.Text) OrElse CDbl(txtY.Text) < -90 OrElse CDbl(txtY.Text) > +90 Then
                 sError = "Insert a value between -90 and +90 for latitude."
                 errPrv.SetError(txtY, sError)
             End If
         Else
-            If txtX.Text.Trim = String.Empty Then
+            If txtX.Text.Trim = String.Empty OrElse Not IsNumeric(txtX.Text) Then
                 sError = "Insert a numeric value for Easting."
                 errPrv.SetError(txtX, sError)
             End If
-            If txtY.Text.Trim = String.Empty Then
+            If txtY.Text.Trim = String.Empty OrElse Not IsNumeric(txtY.Text) Then
                 sError = "Insert a numeric value for Northing."
                 errPrv.SetError(txtY, sError)
             End If
             ' Zones 1 and 60 are both accepted.
-            If txtUTMZone.Text.Trim = String.Empty OrElse CInt(txtUTMZone.Text) < 1 OrElse CInt(txtUTMZone.Text) > 60 Then
+            If txtUTMZone.Text.Trim = String.Empty OrElse Not IsNumeric(txtUTMZone.Text) OrElse CInt(txtUTMZone.Text) < 1 OrElse CInt(txtUTMZone.Text) > 60 Then
                 sError = "Insert an integer value between 1 and 60 for UTM zone."
                 errPrv.SetError(txtUTMZone, sError)
             End If

@@ -517,7 +517,7 @@ Module modConfiguration
         Options.sLandUse = GetChildValue(iniAermodNode, "LandUse", "str", LandUse.Rural.ToString)
         Options.iPopulation = GetChildValue(iniAermodNode, "Population", "int", 0)
         Options.bUseTerrain = GetChildValue(iniAermodNode, "UseTerrain", "boo", False)
-        Options.sCoordinateType = GetChildValue(iniAermodNode, "CoordinateType", "str", False)
+        Options.sCoordinateType = GetChildValue(iniAermodNode, "CoordinateType", "str", CoordinateTypes.UTM.ToString)
         Options.bDebug = GetChildValue(iniAermodNode, "Debug", "boo", False)
 
         ' The InputDefined flags are only ever set to True here, never cleared. A flag left over

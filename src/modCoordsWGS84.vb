@@ -119,7 +119,7 @@ Module modCoordsWGS84
     MeridianArcBase = 0 ': 0 for latitude origin =0 '       3.0.36
     Easting = MeridianArcBase + (dY / (k0)) ': p. 167
     ' When bSE is True, the 10,000,000 m false northing is removed first.
-    If bSE Then Easting = MeridianArcBase + (dY - 10000000) / (1)
+    If bSE Then Easting = MeridianArcBase + (dY - 10000000) / (k0)
 
     MeridianArcFromLat = Easting / (A * (1 - eps2 * (0.25 + eps2 * (0.046875 + 5 * eps2 / 256)))) '  3.0.36
 

@@ -444,11 +444,13 @@ Module modPrepareInput
 
 					' In case PRIME downwash will be used
 					PrintLine(iFn, "Y")
+					PrintLine(iFn, "Y")
 					PrintLine(iFn, BuildingDownwash.sBPIPPRMFile)
 
 				Else
 
 					' In case BPIP downwash will be used
+					PrintLine(iFn, "Y")
 					PrintLine(iFn, "N")
 					PrintLine(iFn, BuildingDownwash.dBuildingHeight)
 					PrintLine(iFn, BuildingDownwash.dBuildingMaximumDimension)
@@ -487,8 +489,9 @@ Module modPrepareInput
 
 		Catch ex As Exception
 
-			' Record that input file has not been created
+			' Record that input file has not been created, and close the files left open
 			InputDefined.bInputPrepared = False
+			FileClose()
 
 			' Enables the submenu Run using the arrow icon (only the submenu Edit input file using the Pen icon)
 			EnableDisableMenu()
@@ -719,8 +722,8 @@ Module modPrepareInput
 
 			ElseIf Source.sStackTemperatureOption = StackTemperatureOptions.TemperatureDifference.ToString Then
 
-				' Temperature used is the Temperature difference
-				dTemp = Source.dStackTemperatureDifference
+				' Temperature used is the Temperature difference, written as a negative value
+				dTemp = -Source.dStackTemperatureDifference
 
 			End If
 
@@ -755,7 +758,7 @@ Module modPrepareInput
 				ElseIf Source.sStackTemperatureOption = StackTemperatureOptions.TemperatureDifference.ToString Then
 
 					' Temperature given as temperature difference --> convert to Kelvin deg
-					dTemp = -dTemp * 5.0 / 9.0
+					dTemp = dTemp * 5.0 / 9.0
 
 				End If
 
@@ -773,9 +776,14 @@ Module modPrepareInput
 					dFlow = h * dVelocity * 3600
 					dFlow = dFlow * dConvert_FlowRate
 				Else
-					dVelocity = dFlow / h / 3600
+					dVelocity = dFlow * dConvert_FlowRate / h / 3600
 					dFlow = Source.dStackFlowRate / dConvert_FlowRate
 				End If
+
+			ElseIf Not Source.bUseVelocity Then
+
+				' Metric flow rate in m3/h --> velocity in m/s over the stack cross-section
+				dVelocity = dFlow / (0.7853981633974483 * dDiam * dDiam) / 3600
 
 			End If
 

@@ -654,8 +654,8 @@ Module modSetup
 
             Case LandUse.Urban.ToString
 
-                ' Only Urban land use is checked. A population of 100 passes and 99 fails.
-                If Options.iPopulation < 100 Then sMessage = "Specify a value > 100 for population."
+                ' Only Urban land use is checked. A population of 101 passes and 100 fails.
+                If Options.iPopulation <= 100 Then sMessage = "Specify a value > 100 for population."
 
         End Select
 

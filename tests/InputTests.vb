@@ -71,9 +71,11 @@ Public Class InputTests
                                                       f.cmbUnits.Text = Units.English.ToString
                                                       f.cmbLandUse.Text = LandUse.Urban.ToString
                                                       f.chkTerrain.Checked = True
-                                                      f.txtPopulation.Text = "50"
-                                                      f.btnOk.PerformClick()
-                                                      Assert.True(f.Visible)
+                                                      For Each sPopulation In {"50", "100", "."}
+                                                          f.txtPopulation.Text = sPopulation
+                                                          f.btnOk.PerformClick()
+                                                          Assert.True(f.Visible, sPopulation)
+                                                      Next
                                                       Assert.False(InputDefined.bOptions)
                                                       f.txtPopulation.Text = "50000"
                                                       f.btnOk.PerformClick()
@@ -86,6 +88,7 @@ Public Class InputTests
     <Fact>
     Public Sub MeteorologyDialogRefusesAMissingAersurfaceFileAndStoresTheManualSurface()
         DefinePointProject()
+        Meteorology.sSeason = String.Empty ' matches no season: no table values to look up
         modSetup.EnableDisableMenu()
         UseDialog(Of frmMeteorology)(AddressOf Main.mnuMeteorology.PerformClick, Sub(f)
                                                               f.optAERSURFACE.Checked = True
@@ -97,10 +100,13 @@ Public Class InputTests
                                                               f.txtAlbedo.Text = "0.25"
                                                               f.txtBowen.Text = "-0.5"
                                                               f.txtRoughness.Text = "0.4"
-                                                              f.txtMinT.Text = "260"
+                                                              f.txtMinT.Text = "-"
                                                               f.txtMaxT.Text = "300"
                                                               f.txtMinWS.Text = "1.5"
                                                               f.txtAnemometerHeight.Text = "12"
+                                                              f.btnOk.PerformClick()
+                                                              Assert.True(f.Visible)
+                                                              f.txtMinT.Text = "260"
                                                               f.btnOk.PerformClick()
                                                           End Sub)
         With Meteorology
@@ -121,6 +127,11 @@ Public Class InputTests
                                                                       f.cmbUnits.Text = DistanceUnits.meters.ToString
                                                                       f.txtRec1.Text = "100"
                                                                       f.txtRec2.Text = "250"
+                                                                      Dim sMinimum = f.txtMinimumDistance.Text
+                                                                      f.txtMinimumDistance.Text = String.Empty
+                                                                      f.btnOk.PerformClick()
+                                                                      Assert.True(f.Visible)
+                                                                      f.txtMinimumDistance.Text = sMinimum
                                                                       f.btnOk.PerformClick()
                                                                   End Sub, DialogResult.Yes)
         Assert.Contains("multiple of 25 m", Assert.Single(asked))
@@ -146,6 +157,10 @@ Public Class InputTests
                                                       Assert.False(InputDefined.bTerrain)
                                                       f.txtTerrainFile.Text = sFile
                                                       f.btnAdd.PerformClick()
+                                                      f.txtX.Text = "-"
+                                                      f.btnOk.PerformClick()
+                                                      Assert.True(f.Visible)
+                                                      f.txtX.Text = "500000"
                                                       f.btnOk.PerformClick()
                                                   End Sub)
         With Terrain
@@ -166,12 +181,72 @@ Public Class InputTests
                                                           Assert.True(Chemistry.bNotUsed)
                                                           f.optOLM.Checked = True
                                                           f.txtOzoneConcentration.Text = "40"
+                                                          f.txtRatio.Text = "."
+                                                          f.btnOk.PerformClick()
+                                                          Assert.True(f.Visible)
+                                                          f.txtRatio.Text = "0.2"
                                                           f.btnOk.PerformClick()
                                                       End Sub)
         With Chemistry
             Assert.Equal((False, True, False, 0.2, 40.0), (.bNotUsed, .bOLM, .bPVMRM, .dNO2NOXRatio, .dOzoneConcentration))
         End With
         Assert.True(InputDefined.bChemistry)
+    End Sub
+
+    <Fact>
+    Public Sub SourceDialogFollowsTheChosenTemperatureOptionAndRefusesNonNumericText()
+        DefinePointProject()
+        Using f As New frmSource
+            f.Show()
+            f.cmbTemperatureOptions.SelectedIndex = 2 ' constant difference, then away and back
+            f.cmbSourceType.SelectedIndex = 3
+            f.cmbSourceType.SelectedIndex = 0
+            Assert.True(f.txtTemperatureDifference.Enabled)
+            f.txtTemperatureDifference.Text = "30"
+            f.txtEmissionRate.Text = "."
+            Assert.Empty(CloseDialogs(Sub() f.btnOk.PerformClick()))
+            Assert.True(f.Visible)
+            f.txtEmissionRate.Text = "2"
+            Assert.Empty(CloseDialogs(Sub() f.btnOk.PerformClick()))
+        End Using
+        Assert.Equal((StackTemperatureOptions.TemperatureDifference.ToString, 30.0, 2.0), (Source.sStackTemperatureOption, Source.dStackTemperatureDifference, Source.dEmissionRate))
+    End Sub
+
+    <Fact>
+    Public Sub BuildingGeometryRefusesNonNumericText()
+        DefinePointProject()
+        BuildingDownwash.bNotUsed = False
+        BuildingDownwash.bGeometry = True
+        Using f As New frmBuildingDownwash
+            f.Show()
+            f.txtHeight.Text = "."
+            Assert.Empty(CloseDialogs(Sub() f.btnOk.PerformClick()))
+            Assert.True(f.Visible)
+        End Using
+        Assert.False(InputDefined.bBuilding)
+    End Sub
+
+    <Fact>
+    Public Sub TerrainFileOfTheStoredFormatIsAddedWhateverTheCaseOfItsExtension()
+        DefinePointProject()
+        Terrain.sTerrainFormat = TerrainFileFormat.NED.ToString
+        Terrain.iTerrainFiles = 1
+        Terrain.sTerrainFiles = {Path.Combine(Path.GetTempPath(), "N40W080.TIF")}
+        Using f As New frmTerrain
+            f.Show()
+            f.txtTerrainFile.Text = Path.Combine(Path.GetTempPath(), "n41w080.tif")
+            f.btnAdd.PerformClick()
+            Assert.Equal(2, f.lstTerrainFiles.Items.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SouthernUtmPointConvertsBackToItsLatitudeAndLongitude()
+        Dim dX, dY, dLng, dLat As Double
+        Dim iZone As Integer
+        modCoordsWGS84.GeogToUTM(-33.9, 18.4, dX, dY, iZone)
+        modCoordsWGS84.UTMtoGeog(dX, dY, iZone, True, dLng, dLat)
+        Assert.Equal((-33.9, 18.4), (Math.Round(dLat, 5), Math.Round(dLng, 5)))
     End Sub
 
 End Class

@@ -42,17 +42,14 @@ Module Program
         Return d
     End Function
 
-    Private Sub AskBuilding(ByVal bSecond As Boolean)
-        ' first block: used?, then existing BPIPPRM file (Y + path) or geometry (N + 6 values);
-        ' second block: N (none or geometry, as in the first) or Y + path
-        If Not bSecond Then
-            bBuilding = (Ask() = "Y")
-            If Not bBuilding Then Return
-        End If
+    Private Sub AskBuilding()
+        ' used?, then existing BPIPPRM file (Y + path) or geometry (N + 6 values); asked twice
+        bBuilding = (Ask() = "Y")
+        If Not bBuilding Then Return
         If Ask() = "Y" Then
             Ask()
             bGeometry = False
-        ElseIf bBuilding Then
+        Else
             bGeometry = True
             HB = AskNum() : LB = AskNum() : WB = AskNum() : AngB = AskNum() : DirS = AskNum() : DistS = AskNum()
         End If
@@ -75,7 +72,7 @@ Module Program
         XMin = Math.Max(1, AskNum())
         If Ask() <> "1" Then AskNum() : Ask() : AskNum()
         Dim bPointLike As Boolean = "PSHF".Contains(sType)
-        If bPointLike Then AskBuilding(False)
+        If bPointLike Then AskBuilding()
         bTerrain = (Ask() = "Y")
         XProbe = AskNum()
         Dim sRecFile As String = Nothing
@@ -99,7 +96,7 @@ Module Program
         If bPointLike Then
             Ask() 'inversion break-up fumigation
             If Ask() = "Y" Then AskNum() : AskNum()
-            AskBuilding(True)
+            AskBuilding()
         End If
         bDebug = (Ask() = "Y")
         Ask()
