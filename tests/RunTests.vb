@@ -76,7 +76,7 @@ Public Class RunTests
             Source.dStackFlowRate = If(bEnglish, Math.PI / 4 * 0.3048 ^ 2 * 60 / 0.3048 ^ 3, Math.PI / 4 * 3600)
             Assert.Single(CloseDialogs(AddressOf modPrepareInput.PrepareInput))
             ' title, units, type, rate, height, diameter, temperature, velocity units, velocity
-            Dim answers = File.ReadAllLines(Executables.sInput).Select(Function(s) Double.Parse(s, Globalization.CultureInfo.InvariantCulture)).Skip(6).Take(3).ToArray()
+            Dim answers = File.ReadAllLines(Executables.sInput).Skip(6).Take(3).Select(Function(s) Double.Parse(s, Globalization.CultureInfo.InvariantCulture)).ToArray()
             Assert.Equal(-20.0, answers(0), 6)
             Assert.Equal(1.0, answers(2), 6)
         Next
