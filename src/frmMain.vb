@@ -12,7 +12,6 @@ Imports Aerscreen_Easy.modUtilities
 Imports Aerscreen_Easy.modDeclarations
 Imports Aerscreen_Easy.modSetup
 Imports Aerscreen_Easy.modConfiguration
-Imports Aerscreen_Easy.modUnits
 Imports Aerscreen_Easy.modPrepareInput
 
 Public Class frmMain
