@@ -262,7 +262,7 @@ Module modSetup
         ' Four charts share these defaults. ChartOptions needs at least four elements, and the
         ' CHtype members used after the loop must fall in 0 to 3 to receive them. Each pass
         ' creates six new Font objects, 24 in all, so no chart shares a font with another.
-        For index As Integer = 0 To 3
+        For index As Integer = 0 To iMaxChartTypes - 1
 
             ChartOptions(index).bShowTitle = True
             ChartOptions(index).cTitleColor.R = 0
