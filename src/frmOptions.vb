@@ -43,18 +43,18 @@ Public Class frmOptions
     End Sub
 
     Private Sub DefineToolTips()
-        Dim oTest As New ToolTip With {
+        Dim tpOptions As New ToolTip With {
             .IsBalloon = True,
             .ToolTipIcon = ToolTipIcon.Info,
             .ToolTipTitle = "Options tips",
             .BackColor = tipBkgColor
         }
-        oTest.SetToolTip(Me.btnOk, "Save and close")
-        oTest.SetToolTip(Me.btnClose, "Close without saving")
-        oTest.SetToolTip(Me.btnOutputDirectory, "Choose the output directory")
-        oTest.SetToolTip(Me.txtTitle, "Enter the run title.")
-        oTest.SetToolTip(Me.txtPopulation, "Enter the population of the urban area." & Environment.NewLine & "Must be a number greater than 100.")
-        oTest.Active = True
+        tpOptions.SetToolTip(Me.btnOk, "Save and close")
+        tpOptions.SetToolTip(Me.btnClose, "Close without saving")
+        tpOptions.SetToolTip(Me.btnOutputDirectory, "Choose the output directory")
+        tpOptions.SetToolTip(Me.txtTitle, "Enter the run title.")
+        tpOptions.SetToolTip(Me.txtPopulation, "Enter the population of the urban area." & Environment.NewLine & "Must be a number greater than 100.")
+        tpOptions.Active = True
     End Sub
 
     Private Sub btnOutputDirectory_Click(sender As Object, e As EventArgs) Handles btnOutputDirectory.Click
