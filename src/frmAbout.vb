@@ -23,9 +23,9 @@ Public Class frmAbout
         Me.lblInfo.AutoSize = True
 
         ' add copyright year
-        Dim iYear As String = CStr(Year(Now))
+        Dim sYear As String = CStr(Year(Now))
         ' The year comes from the clock at load time.
-        Me.lblCopyright.Text = "Copyright (c) (" & iYear & ") Zalronia srl"
+        Me.lblCopyright.Text = "Copyright (c) (" & sYear & ") Zalronia srl"
         Me.lblCopyright.AutoSize = True
 
         ' add copyright
