@@ -204,14 +204,14 @@ Public Class frmReceptors
         If bCheckInput() Then
             ' Check if maximum distance to probe value is a multiple of 25 m.
             Dim dDistancetoProbe As Double = CDbl(txtDistanceToProbe.Text)
-            Dim dTest As Object
+            Dim dRoundedDistance As Double
             ' Int floors the quotient, so the value is rounded down, never up. For example, 5010
             ' becomes Int(200.4) * 25 = 5000, and 5024 also becomes 5000.
-            dTest = Int(dDistancetoProbe / 25) * 25
-            If dDistancetoProbe <> dTest Then
+            dRoundedDistance = Int(dDistancetoProbe / 25) * 25
+            If dDistancetoProbe <> dRoundedDistance Then
                 ' The field is rewritten before the question is asked. If the user answers No, the
                 ' dialog stays open with the rounded value already in the box.
-                txtDistanceToProbe.Text = dTest.ToString
+                txtDistanceToProbe.Text = dRoundedDistance.ToString
                 If MessageBox.Show("The maximum distance to probe has been" & Chr(13) & Chr(10) & _
                          "changed to the closest multiple of 25 m." & Chr(13) & Chr(10) & _
                          "Do you want to continue ?", "AERSCREEN Easy", _
