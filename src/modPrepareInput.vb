@@ -81,8 +81,6 @@ Module modPrepareInput
 			Dim dDiam As Double
 			Dim dVelocity As Double
 			Dim dFlow As Double
-			Dim dPot As Double
-			Dim dPeak As Double
 			Dim dLength As Double
 			Dim dWidth As Double
 			Dim dSigmaY As Double
@@ -187,7 +185,7 @@ Module modPrepareInput
 			ElseIf Source.sSourceType = Sources.VOLUME.ToString Then
 
 				' Volume source parameters
-				GetVolumeSourceParameters(dPot, dPeak, dSigmaY, dSigmaZ, sErrMsg)
+				GetVolumeSourceParameters(dRate, dHeight, dSigmaY, dSigmaZ, sErrMsg)
 				If sErrMsg IsNot Nothing Then
 					FileClose(iFn)
 					IssueErrorMessage(sErrMsg)
@@ -195,8 +193,8 @@ Module modPrepareInput
 				End If
 
 				' Print volume source parameters
-				PrintLine(iFn, dPot)
-				PrintLine(iFn, dPeak)
+				PrintLine(iFn, dRate)
+				PrintLine(iFn, dHeight)
 				PrintLine(iFn, dSigmaY)
 				PrintLine(iFn, dSigmaZ)
 
@@ -768,15 +766,15 @@ Module modPrepareInput
 
 				' 0.7853981633974483 is pi/4, so this is the stack cross-section in square metres;
 				' a 1 m diameter gives 0.785 m².
-				Dim h As Object = 0.7853981633974483 * dDiam * dDiam
+				Dim dArea As Double = 0.7853981633974483 * dDiam * dDiam
 
 				' If velocity used, convert its units to m3 and m/s, otherwise convert flow rate to m3/h
 				If Source.bUseVelocity Then
 					dVelocity = dVelocity * dConvert_Velocity
-					dFlow = h * dVelocity * 3600
+					dFlow = dArea * dVelocity * 3600
 					dFlow = dFlow * dConvert_FlowRate
 				Else
-					dVelocity = dFlow * dConvert_FlowRate / h / 3600
+					dVelocity = dFlow * dConvert_FlowRate / dArea / 3600
 					dFlow = Source.dStackFlowRate / dConvert_FlowRate
 				End If
 
