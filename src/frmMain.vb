@@ -559,14 +559,12 @@ Public Class frmMain
 
 
             Dim sTemp As String = String.Empty
-            Dim sInput As String
+            Dim sConsoleFile As String
             Dim sOutput As String
-            Dim iOUT As Integer
-            Dim sOUT As String
-            Dim sBAT As String
-            Dim sBATAdd As String
-            Dim sEXE As String
-            Dim sAR As String
+            Dim iBatchFile As Integer
+            Dim sBatchFile As String
+            Dim sArgs As String
+            Dim sCommandLine As String
             Dim sErrMsg As String
 
 
@@ -680,19 +678,19 @@ Public Class frmMain
                 FileClose(iTemp)
             End If
 
-            sInput = Options.sOutputDirectory & "prc.ou"
-            iOUT = FreeFile()
+            sConsoleFile = Options.sOutputDirectory & "prc.ou"
+            iBatchFile = FreeFile()
             ' go.bat is truncated on open, so each run writes it afresh with a single command
             ' line.
-            sOUT = Options.sOutputDirectory & "go.bat"
-            FileOpen(iOUT, sOUT, OpenMode.Output, OpenAccess.Write)
+            sBatchFile = Options.sOutputDirectory & "go.bat"
+            FileOpen(iBatchFile, sBatchFile, OpenMode.Output, OpenAccess.Write)
             ' In a batch file a single % starts variable expansion, so every % in both paths is
             ' doubled. For example, 50%run becomes 50%%run and cmd reads it back as 50%run.
             ' aerscreen.exe reads its answers from the prepared input file on stdin, and its
             ' console output goes to prc.ou.
-            sAR = "aerscreen.exe < """ & Executables.sInput.Replace("%", "%%") & """ > """ & sInput.Replace("%", "%%") & """"
-            PrintLine(iOUT, sAR)
-            FileClose(iOUT)
+            sCommandLine = "aerscreen.exe < """ & Executables.sInput.Replace("%", "%%") & """ > """ & sConsoleFile.Replace("%", "%%") & """"
+            PrintLine(iBatchFile, sCommandLine)
+            FileClose(iBatchFile)
 
             txtDisplay.Text &= "Simulation launched. Please wait ..." & vbCrLf
             UpdateStatusLabel("Wait: Simulation launched...", True)
@@ -701,9 +699,7 @@ Public Class frmMain
 
             sErrMsg = String.Empty
             sOutput = String.Empty
-            sEXE = String.Empty
-            sBATAdd = sOUT
-            sBAT = String.Empty
+            sArgs = String.Empty
             Me.Cursor = Cursors.WaitCursor
             ' The batch file is passed as the executable with empty arguments, so Arguments is
             ' never set. The working directory is the output folder, which is where go.bat finds
@@ -711,10 +707,10 @@ Public Class frmMain
             If Environment.OSVersion.Platform = PlatformID.Unix Then
                 ' No batch files under Mono: do what go.bat's line does (a working folder with
                 ' backslashes stops the child there).
-                StartEXE(Options.sOutputDirectory & "aerscreen.exe", sEXE, Options.sOutputDirectory.Replace("\", "/"), sErrMsg, sOutput, Executables.sInput)
-                File.WriteAllText(sInput, sOutput)
+                StartEXE(Options.sOutputDirectory & "aerscreen.exe", sArgs, Options.sOutputDirectory.Replace("\", "/"), sErrMsg, sOutput, Executables.sInput)
+                File.WriteAllText(sConsoleFile, sOutput)
             Else
-                StartEXE(sBATAdd, sEXE, Options.sOutputDirectory, sErrMsg, sOutput)
+                StartEXE(sBatchFile, sArgs, Options.sOutputDirectory, sErrMsg, sOutput)
             End If
             Me.Cursor = Cursors.Default
             ' A run that failed to start or wrote errors is reported, not shown as done.
