@@ -10,7 +10,7 @@ Public Class frmTerrain
     ''' Number of rows in lstTerrainFiles. It is updated on every add and remove because the checks
     ''' and the save loop index rows by it.
     ''' </summary>
-    Private iLevelsIn As Integer
+    Private iListedFiles As Integer
     ''' <summary>
     ''' Index of the selected row, or -1 when none. Remove relies on the -1 value.
     ''' </summary>
@@ -50,7 +50,7 @@ Public Class frmTerrain
             cmbFileFormat.Items.Clear()
             cmbFileFormat.Items.Add(TerrainFileFormat.DEM.ToString)
             cmbFileFormat.Items.Add(TerrainFileFormat.NED.ToString)
-            ' Setting Text can raise SelectedIndexChanged while iLevelsIn is still 0. The units
+            ' Setting Text can raise SelectedIndexChanged while iListedFiles is still 0. The units
             ' state is therefore set explicitly below.
             cmbFileFormat.Text = Terrain.sTerrainFormat
             '
@@ -117,7 +117,7 @@ Public Class frmTerrain
 
             ' Once files are listed, the format is locked, so every file shares the format chosen
             ' before the first add.
-            If iLevelsIn > 0 Then
+            If iListedFiles > 0 Then
                 cmbFileFormat.Enabled = False
             Else
                 cmbFileFormat.Enabled = True
@@ -170,7 +170,7 @@ Public Class frmTerrain
 
     Private Sub cmbFileFormat_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbFileFormat.SelectedIndexChanged
         ' With files listed, the format combo is disabled and the units state is left alone.
-        If iLevelsIn = 0 Then cmbUnits.Enabled = cmbFileFormat.Text = TerrainFileFormat.NED.ToString
+        If iListedFiles = 0 Then cmbUnits.Enabled = cmbFileFormat.Text = TerrainFileFormat.NED.ToString
     End Sub
 
     Private Sub optSourceBaseHeightManually_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optSourceBaseHeightManually.CheckedChanged
@@ -268,12 +268,12 @@ Public Class frmTerrain
 
         ' Indicate that we are adding a terrain file.
         bAddTerrainFile = True
-        If bAddTerrainFile Then iLevelsIn += 1
+        If bAddTerrainFile Then iListedFiles += 1
 
         ' Add it.
         ListViewMakeRow(lstTerrainFiles, txtTerrainFile.Text)
 
-        If iLevelsIn > 0 Then
+        If iListedFiles > 0 Then
             btnRemove.Enabled = True
             btnRemoveAll.Enabled = True
         End If
@@ -300,12 +300,12 @@ Public Class frmTerrain
 
         ' The stored count drives the loop, so Terrain.sTerrainFiles must hold at least that many
         ' entries.
-        iLevelsIn = Terrain.iTerrainFiles
+        iListedFiles = Terrain.iTerrainFiles
 
-        If iLevelsIn Then
+        If iListedFiles Then
 
             bAddTerrainFile = True
-            For i = 0 To iLevelsIn - 1
+            For i = 0 To iListedFiles - 1
                 ListViewMakeRow(lstTerrainFiles, Terrain.sTerrainFiles(i))
             Next i
             ' This takes the last three characters of the first stored path in lower case, as
@@ -327,7 +327,7 @@ Public Class frmTerrain
         ' A rejected file leaves its reason on errPrv and the list unchanged.
         If bCheckLevel() Then
             AddLevel()
-            If iLevelsIn > 0 Then
+            If iListedFiles > 0 Then
                 cmbFileFormat.Enabled = False
             Else
                 cmbFileFormat.Enabled = True
@@ -354,8 +354,8 @@ Public Class frmTerrain
             ' Check if level already in listview
             '
             bLevelFound = False
-            If iLevelsIn > 0 Then
-                For i = 0 To iLevelsIn - 1
+            If iListedFiles > 0 Then
+                For i = 0 To iListedFiles - 1
                     ' Duplicates are found by exact, case-sensitive text against the trimmed path.
                     If lstTerrainFiles.Items(i).SubItems(0).Text = txtTerrainFile.Text.Trim Then
                         bLevelFound = True
@@ -412,11 +412,11 @@ Public Class frmTerrain
         lstTerrainFiles.Items(iSel).Remove()
         ' The count is recounted from the list rather than decremented, so it matches the rows
         ' actually left.
-        iLevelsIn = lstTerrainFiles.Items.Count
+        iListedFiles = lstTerrainFiles.Items.Count
         '
         ' No levels left
         '
-        If iLevelsIn = 0 Then
+        If iListedFiles = 0 Then
             btnRemove.Enabled = False
             btnRemoveAll.Enabled = False
             sExtOld = vbNullString
@@ -424,7 +424,7 @@ Public Class frmTerrain
         iSel = -1
         txtTerrainFile.Text = String.Empty
 
-        If iLevelsIn > 0 Then
+        If iListedFiles > 0 Then
             cmbFileFormat.Enabled = False
         Else
             cmbFileFormat.Enabled = True
@@ -437,7 +437,7 @@ Public Class frmTerrain
         ' Remove all levels
         '---------------------
 
-        If iLevelsIn = 0 Then
+        If iListedFiles = 0 Then
             MessageBox.Show("There are no files to remove.", String.Empty, MessageBoxButtons.OK, _
                       MessageBoxIcon.Information)
             Exit Sub
@@ -452,7 +452,7 @@ Public Class frmTerrain
             btnAdd.Enabled = True
             txtTerrainFile.Text = String.Empty
             iSel = -1
-            iLevelsIn = 0
+            iListedFiles = 0
             cmbFileFormat.Enabled = True
             sExtOld = vbNullString
         End If
@@ -532,12 +532,12 @@ Public Class frmTerrain
             '
             ' Terrain files
             ' 
-            Terrain.iTerrainFiles = CType(iLevelsIn, Short)
+            Terrain.iTerrainFiles = CType(iListedFiles, Short)
             ' With no files this is ReDim to -1, which gives an empty array.
-            ReDim Terrain.sTerrainFiles(iLevelsIn - 1)
+            ReDim Terrain.sTerrainFiles(iListedFiles - 1)
 
             ' The rows are copied in list order, shifting the 1-based counter to 0-based indices.
-            For i As Int32 = 1 To iLevelsIn
+            For i As Int32 = 1 To iListedFiles
                 Terrain.sTerrainFiles(i - 1) = lstTerrainFiles.Items(i - 1).SubItems(0).Text
             Next i
 
@@ -610,11 +610,11 @@ Public Class frmTerrain
         If Options.bUseTerrain Then
             ' Files are required only when Options.bUseTerrain is set. Otherwise the list is saved
             ' as it stands.
-            If iLevelsIn <= 0 Then
+            If iListedFiles <= 0 Then
                 sError = "At least a terrain file must be listed."
                 errPrv.SetError(txtTerrainFile, sError)
             Else
-                For i = 1 To iLevelsIn
+                For i = 1 To iListedFiles
                     sExt = "dem"
                     If cmbFileFormat.Text = TerrainFileFormat.NED.ToString Then sExt = "tif"
 
