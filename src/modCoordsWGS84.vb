@@ -26,7 +26,7 @@ Module modCoordsWGS84
     Const k0 As Double = 0.9996
     Dim e As Double, e1 As Double
     Dim eps2 As Double
-    Dim iZone0Meridian As Integer
+    Dim iLatitudeBand As Integer
     Dim RadLat As Double
     Dim rho As Double
     Dim eta2 As Double
@@ -39,23 +39,23 @@ Module modCoordsWGS84
 
     'WGS-1984
     Const A As Double = 6378137.0 '   meters
-    Const iE As Double = 6356752.314247833 '   meters
+    Const SemiMinorAxis As Double = 6356752.314247833 '   meters
 
     ' First eccentricity from the two semi-axes, e^2 = 1 - (b/a)^2. The eps2 line below computes
     ' the same e^2.
-    e = Math.Sqrt(1.0# - iE / A * (iE / A))
+    e = Math.Sqrt(1.0# - SemiMinorAxis / A * (SemiMinorAxis / A))
     RadLat = dLatd * dRad
     ' Six-degree zones counted east from -180. For -75: (105)/6 = 17.5, Int gives 17, so the zone
     ' is 18. A longitude of exactly 180 gives 61.
     iUTMz = CInt(1 + Int((dLngd + 180) / 6))
     If dLatd > -80 And dLatd < 72 Then
-      iZone0Meridian = CInt(Int((dLatd + 80) / 8) + 2)
+      iLatitudeBand = CInt(Int((dLatd + 80) / 8) + 2)
     End If
     ' Central meridian of the zone. For zone 18: 3 + 102 - 180 = -75.
     L0 = 3 + 6 * (iUTMz - 1) - 180
 
     e1 = e / Math.Sqrt(1.0# - e * e) ': equation 3.10 '  3.0.30
-    eps2 = 1 - iE / A * (iE / A) '    '  3.0.39
+    eps2 = 1 - SemiMinorAxis / A * (SemiMinorAxis / A) '    '  3.0.39
     eta2 = e * e / (1 - e * e) ': equation 4.14 '   3.0.42
     ' Prime-vertical radius of curvature at the latitude.
     rho = A / Math.Sqrt(1 - e * Math.Sin(RadLat) * (e * Math.Sin(RadLat))) '    3.0.40
@@ -88,40 +88,40 @@ Module modCoordsWGS84
   ''' Inverse of GeogToUTM. The zone and hemisphere must be supplied, because the coordinates alone
   ''' do not carry them.
   ''' </summary>
-  Public Sub UTMtoGeog(ByVal dX As Double, ByVal dY As Double, ByVal iUTMz As Integer, ByVal bSE As Boolean, ByRef dLngd As Double, ByRef dLat As Double)
+  Public Sub UTMtoGeog(ByVal dX As Double, ByVal dY As Double, ByVal iUTMz As Integer, ByVal bSouth As Boolean, ByRef dLngd As Double, ByRef dLat As Double)
     'dX Easting
     'dY Northing
     Const k0 As Double = 0.9996
     Const A As Double = 6378137.0 '  meters
-    Const iE As Double = 6356752.314247833 '   meters
+    Const SemiMinorAxis As Double = 6356752.314247833 '   meters
 
     Dim ro0 As Double
     Dim e As Double, e1 As Double
     Dim eps2 As Double, eta2 As Double
     Dim t As Double, b As Double
-    Dim iZone3 As Double
+    Dim L0 As Double
     Dim rho As Double
-    Dim DeltaX As Double, DeltaY2 As Double
-    Dim LambdaLng As Double
+    Dim DeltaLambda As Double, DeltaY2 As Double
+    Dim RadLat As Double
     Dim b1 As Double, b2 As Double, MeridianArcFromLat As Double, MeridianArcBase As Double
-    Dim Easting As Double
+    Dim MeridianArc As Double
 
-    e = Math.Sqrt(1.0# - iE / A * (iE / A))
+    e = Math.Sqrt(1.0# - SemiMinorAxis / A * (SemiMinorAxis / A))
     e1 = e / Math.Sqrt(1.0# - e * e) ': p. 9
-    eps2 = 1 - iE / A * (iE / A) '  p. 176
+    eps2 = 1 - SemiMinorAxis / A * (SemiMinorAxis / A) '  p. 176
     eta2 = e * e / (1 - e * e) ': equation 4.14 '     p. 178
 
     ' Central meridian of the zone, the same formula as in GeogToUTM.
-    iZone3 = 3 + 6 * (iUTMz - 1) - 180
+    L0 = 3 + 6 * (iUTMz - 1) - 180
 
     b1 = (1 - Math.Sqrt(1 - e * e)) / (1 + Math.Sqrt(1 - e * e)) '  3.0.25
 
     MeridianArcBase = 0 ': 0 for latitude origin =0 '       3.0.36
-    Easting = MeridianArcBase + (dY / (k0)) ': p. 167
-    ' When bSE is True, the 10,000,000 m false northing is removed first.
-    If bSE Then Easting = MeridianArcBase + (dY - 10000000) / (k0)
+    MeridianArc = MeridianArcBase + (dY / (k0)) ': p. 167
+    ' When bSouth is True, the 10,000,000 m false northing is removed first.
+    If bSouth Then MeridianArc = MeridianArcBase + (dY - 10000000) / (k0)
 
-    MeridianArcFromLat = Easting / (A * (1 - eps2 * (0.25 + eps2 * (0.046875 + 5 * eps2 / 256)))) '  3.0.36
+    MeridianArcFromLat = MeridianArc / (A * (1 - eps2 * (0.25 + eps2 * (0.046875 + 5 * eps2 / 256)))) '  3.0.36
 
     b2 = MeridianArcFromLat + b1 * (1.5 - 27 * b1 * b1 / 32) * Math.Sin(2 * MeridianArcFromLat)
     b2 += b1 * b1 * (1.3125 - 55 * b1 * b1 / 32) * Math.Sin(4 * MeridianArcFromLat) ': p. 167, 3.0.34
@@ -136,14 +136,14 @@ Module modCoordsWGS84
 
     ' Removing the 500000 m false easting centres x on the meridian.
     DeltaY2 = (dX - 500000) / (rho * k0)
-    LambdaLng = DeltaY2 * DeltaY2 * (1 / 2 - DeltaY2 * DeltaY2 * (5 + 3 * t + 10 * b - 4 * b * b - 9 * eta2) / 24)
-    LambdaLng += Math.Pow(DeltaY2, 6.0#) * (61 + 90 * t + 298 * b + 45 * t * t - 252 * eta2 - 3 * b * b) / 720 ' p. 128-129
-    LambdaLng = b2 - (rho * Math.Tan(b2) / ro0) * LambdaLng
-    dLat = LambdaLng / dRad
+    RadLat = DeltaY2 * DeltaY2 * (1 / 2 - DeltaY2 * DeltaY2 * (5 + 3 * t + 10 * b - 4 * b * b - 9 * eta2) / 24)
+    RadLat += Math.Pow(DeltaY2, 6.0#) * (61 + 90 * t + 298 * b + 45 * t * t - 252 * eta2 - 3 * b * b) / 720 ' p. 128-129
+    RadLat = b2 - (rho * Math.Tan(b2) / ro0) * RadLat
+    dLat = RadLat / dRad
 
-    DeltaX = (DeltaY2 * (1 + DeltaY2 * DeltaY2 * ((-1 - 2 * t - b) / 6 + DeltaY2 * DeltaY2 * (5 - 2 * b + 28 * t - 3 * b * b + 8 * eta2 + 24 * t * t) / 120))) / Math.Cos(b2) '          3.0.41
+    DeltaLambda = (DeltaY2 * (1 + DeltaY2 * DeltaY2 * ((-1 - 2 * t - b) / 6 + DeltaY2 * DeltaY2 * (5 - 2 * b + 28 * t - 3 * b * b + 8 * eta2 + 24 * t * t) / 120))) / Math.Cos(b2) '          3.0.41
     ' The longitude is the central meridian plus the computed offset in degrees.
-    dLngd = iZone3 + DeltaX / dRad
+    dLngd = L0 + DeltaLambda / dRad
   End Sub
 
 End Module
