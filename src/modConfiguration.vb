@@ -492,197 +492,197 @@ Module modConfiguration
     ''' </summary>
     Public Function bLoadConfiguration() As Boolean
 
-        Dim iniDocument As XmlDocument = New XmlDocument
-        Dim iniAermodNode As XmlNode
+        Dim xml_document As XmlDocument = New XmlDocument
+        Dim section_node As XmlNode
 
         Try
             ' A malformed or unreadable file throws here. Nothing has been changed yet at that
             ' point, so a failed load leaves the current settings untouched.
-            iniDocument.Load(sConfigurationFile)
+            xml_document.Load(sConfigurationFile)
         Catch ex As Exception
             MessageBox.Show("Error opening file '" & sConfigurationFile & "'" & ControlChars.NewLine &
              ex.Message, "AERSCREEN Easy",
              MessageBoxButtons.OK, MessageBoxIcon.Error)
-            If iniDocument IsNot Nothing Then
-                iniDocument = Nothing
+            If xml_document IsNot Nothing Then
+                xml_document = Nothing
             End If
             Return False
         End Try
         ' Item returns the first child element with this name, or Nothing when the section is
         ' missing. GetChildValue then returns the default for every field.
-        iniAermodNode = iniDocument.DocumentElement.Item("Options")
-        Options.sOutputDirectory = GetChildValue(iniAermodNode, "OutputDirectory", "str", String.Empty)
-        Options.sRunTitle = GetChildValue(iniAermodNode, "RunTitle", "str", String.Empty)
-        Options.sUnits = GetChildValue(iniAermodNode, "Units", "str", Units.Metric.ToString)
-        Options.sLandUse = GetChildValue(iniAermodNode, "LandUse", "str", LandUse.Rural.ToString)
-        Options.iPopulation = GetChildValue(iniAermodNode, "Population", "int", 0)
-        Options.bUseTerrain = GetChildValue(iniAermodNode, "UseTerrain", "boo", False)
-        Options.sCoordinateType = GetChildValue(iniAermodNode, "CoordinateType", "str", CoordinateTypes.UTM.ToString)
-        Options.bDebug = GetChildValue(iniAermodNode, "Debug", "boo", False)
+        section_node = xml_document.DocumentElement.Item("Options")
+        Options.sOutputDirectory = GetChildValue(section_node, "OutputDirectory", "str", String.Empty)
+        Options.sRunTitle = GetChildValue(section_node, "RunTitle", "str", String.Empty)
+        Options.sUnits = GetChildValue(section_node, "Units", "str", Units.Metric.ToString)
+        Options.sLandUse = GetChildValue(section_node, "LandUse", "str", LandUse.Rural.ToString)
+        Options.iPopulation = GetChildValue(section_node, "Population", "int", 0)
+        Options.bUseTerrain = GetChildValue(section_node, "UseTerrain", "boo", False)
+        Options.sCoordinateType = GetChildValue(section_node, "CoordinateType", "str", CoordinateTypes.UTM.ToString)
+        Options.bDebug = GetChildValue(section_node, "Debug", "boo", False)
 
         ' The InputDefined flags are only ever set to True here, never cleared. A flag left over
         ' from earlier settings therefore stays set.
         If Options.sRunTitle <> String.Empty Then InputDefined.bOptions = True
 
-        iniAermodNode = iniDocument.DocumentElement.Item("Source")
-        Source.sSourceType = GetChildValue(iniAermodNode, "SourceType", "str", "POINT")
-        Source.dEmissionRate = GetChildValue(iniAermodNode, "EmissionRate", "dbl", 0)
+        section_node = xml_document.DocumentElement.Item("Source")
+        Source.sSourceType = GetChildValue(section_node, "SourceType", "str", "POINT")
+        Source.dEmissionRate = GetChildValue(section_node, "EmissionRate", "dbl", 0)
         ' This must mirror the branching in MakeSourceItem. Fields of other source types are not
         ' touched and keep their previous values.
         Select Case Source.sSourceType
             Case Sources.POINT.ToString, Sources.POINTCAP.ToString, Sources.POINTHOR.ToString
-                Source.dStackHeight = GetChildValue(iniAermodNode, "StackHeight", "dbl", 0)
-                Source.dStackDiameter = GetChildValue(iniAermodNode, "StackDiameter", "dbl", 0)
-                Source.sStackTemperatureOption = GetChildValue(iniAermodNode, "TemperatureOption", "str",
+                Source.dStackHeight = GetChildValue(section_node, "StackHeight", "dbl", 0)
+                Source.dStackDiameter = GetChildValue(section_node, "StackDiameter", "dbl", 0)
+                Source.sStackTemperatureOption = GetChildValue(section_node, "TemperatureOption", "str",
                     StackTemperatureOptions.EmissionTemperature.ToString)
                 Select Case Source.sStackTemperatureOption
                     Case StackTemperatureOptions.EmissionTemperature.ToString
-                        Source.dStackTemperature = GetChildValue(iniAermodNode, "StackTemperature", "dbl", 0)
+                        Source.dStackTemperature = GetChildValue(section_node, "StackTemperature", "dbl", 0)
                     Case StackTemperatureOptions.AmbientTemperature.ToString
 
                     Case StackTemperatureOptions.TemperatureDifference.ToString
-                        Source.dStackTemperatureDifference = GetChildValue(iniAermodNode, "StackTemperatureDifference", "dbl", 0)
+                        Source.dStackTemperatureDifference = GetChildValue(section_node, "StackTemperatureDifference", "dbl", 0)
                 End Select
-                Source.bUseVelocity = GetChildValue(iniAermodNode, "UseVelocity", "boo", True)
+                Source.bUseVelocity = GetChildValue(section_node, "UseVelocity", "boo", True)
                 If Source.bUseVelocity Then
-                    Source.dStackExitVelocity = GetChildValue(iniAermodNode, "StackExitVelocity", "dbl", 0)
+                    Source.dStackExitVelocity = GetChildValue(section_node, "StackExitVelocity", "dbl", 0)
                 Else
-                    Source.dStackFlowRate = GetChildValue(iniAermodNode, "StackFlowRate", "dbl", 0)
+                    Source.dStackFlowRate = GetChildValue(section_node, "StackFlowRate", "dbl", 0)
                 End If
             Case Sources.FLARE.ToString
-                Source.dStackHeight = GetChildValue(iniAermodNode, "StackHeight", "dbl", 0)
-                Source.dTotalHeatReleaseRate = GetChildValue(iniAermodNode, "TotalHeatReleaseRate", "dbl", 0)
-                Source.dHeatLossFraction = GetChildValue(iniAermodNode, "HeatLossFraction", "dbl", 0.55)
+                Source.dStackHeight = GetChildValue(section_node, "StackHeight", "dbl", 0)
+                Source.dTotalHeatReleaseRate = GetChildValue(section_node, "TotalHeatReleaseRate", "dbl", 0)
+                Source.dHeatLossFraction = GetChildValue(section_node, "HeatLossFraction", "dbl", 0.55)
             Case Sources.VOLUME.ToString
-                Source.dCenterVolumeHeight = GetChildValue(iniAermodNode, "CenterVolumeHeight", "dbl", 0)
-                Source.dInitialLateralDimension = GetChildValue(iniAermodNode, "InitialLateralDimension", "dbl", 0)
-                Source.dInitialVerticalDimension = GetChildValue(iniAermodNode, "InitialVerticalDimension", "dbl", 0)
+                Source.dCenterVolumeHeight = GetChildValue(section_node, "CenterVolumeHeight", "dbl", 0)
+                Source.dInitialLateralDimension = GetChildValue(section_node, "InitialLateralDimension", "dbl", 0)
+                Source.dInitialVerticalDimension = GetChildValue(section_node, "InitialVerticalDimension", "dbl", 0)
             Case Sources.AREA.ToString
-                Source.dInitialVerticalDimension = GetChildValue(iniAermodNode, "InitialVerticalDimension", "dbl", 0)
-                Source.dReleaseHeight = GetChildValue(iniAermodNode, "ReleaseHeight", "dbl", 0)
-                Source.dFirstSize = GetChildValue(iniAermodNode, "FirstSize", "dbl", 0)
-                Source.dSecondSize = GetChildValue(iniAermodNode, "SecondSize", "dbl", 0)
+                Source.dInitialVerticalDimension = GetChildValue(section_node, "InitialVerticalDimension", "dbl", 0)
+                Source.dReleaseHeight = GetChildValue(section_node, "ReleaseHeight", "dbl", 0)
+                Source.dFirstSize = GetChildValue(section_node, "FirstSize", "dbl", 0)
+                Source.dSecondSize = GetChildValue(section_node, "SecondSize", "dbl", 0)
             Case Sources.AREACIRC.ToString
-                Source.dInitialVerticalDimension = GetChildValue(iniAermodNode, "InitialVerticalDimension", "dbl", 0)
-                Source.dReleaseHeight = GetChildValue(iniAermodNode, "ReleaseHeight", "dbl", 0)
-                Source.dRadius = GetChildValue(iniAermodNode, "Radius", "dbl", 0)
+                Source.dInitialVerticalDimension = GetChildValue(section_node, "InitialVerticalDimension", "dbl", 0)
+                Source.dReleaseHeight = GetChildValue(section_node, "ReleaseHeight", "dbl", 0)
+                Source.dRadius = GetChildValue(section_node, "Radius", "dbl", 0)
         End Select
         ' A source counts as defined only when its emission rate is positive. A rate of 0,
         ' including a missing element, leaves the flag as it was.
         If Source.dEmissionRate > 0 Then InputDefined.bSource = True
 
-        iniAermodNode = iniDocument.DocumentElement.Item("Receptors")
-        Receptors.dMinimumDistanceToAmbientAir = GetChildValue(iniAermodNode, "MinimumDistanceToAmbientAir", "dbl", 0)
-        Receptors.dProbeDistance = GetChildValue(iniAermodNode, "MaximumProbeDistance", "dbl", 0)
-        Receptors.bFlagpole = GetChildValue(iniAermodNode, "UseFlagpole", "boo", False)
-        Receptors.dFlagpoleHeight = GetChildValue(iniAermodNode, "FlagpoleHeight", "dbl", 0)
-        Receptors.bUseDiscreteReceptors = GetChildValue(iniAermodNode, "UseDiscreteReceptors", "boo", False)
-        Receptors.sDistanceUnits = GetChildValue(iniAermodNode, "DistanceUnits", "str", DistanceUnits.meters.ToString)
-        Receptors.iDiscreteReceptors = GetChildValue(iniAermodNode, "DiscreteReceptors", "int", 0)
+        section_node = xml_document.DocumentElement.Item("Receptors")
+        Receptors.dMinimumDistanceToAmbientAir = GetChildValue(section_node, "MinimumDistanceToAmbientAir", "dbl", 0)
+        Receptors.dProbeDistance = GetChildValue(section_node, "MaximumProbeDistance", "dbl", 0)
+        Receptors.bFlagpole = GetChildValue(section_node, "UseFlagpole", "boo", False)
+        Receptors.dFlagpoleHeight = GetChildValue(section_node, "FlagpoleHeight", "dbl", 0)
+        Receptors.bUseDiscreteReceptors = GetChildValue(section_node, "UseDiscreteReceptors", "boo", False)
+        Receptors.sDistanceUnits = GetChildValue(section_node, "DistanceUnits", "str", DistanceUnits.meters.ToString)
+        Receptors.iDiscreteReceptors = GetChildValue(section_node, "DiscreteReceptors", "int", 0)
         ' With a count of 0, the distance array is left as it was.
         If Receptors.iDiscreteReceptors > 0 Then
             ' The array is sized exactly to the stored count. Any value it kept is overwritten by
             ' the loop, and a missing DiscreteReceptor_n element loads as 0.
             ReDim Preserve Receptors.dDistance(Receptors.iDiscreteReceptors - 1)
             For I As Byte = 1 To Receptors.iDiscreteReceptors
-                Receptors.dDistance(I - 1) = GetChildValue(iniAermodNode, "DiscreteReceptor_" & I.ToString, "dbl", 0)
+                Receptors.dDistance(I - 1) = GetChildValue(section_node, "DiscreteReceptor_" & I.ToString, "dbl", 0)
             Next I
         End If
         If Receptors.dProbeDistance > 0 Then InputDefined.bReceptors = True
 
-        iniAermodNode = iniDocument.DocumentElement.Item("BuildingDownwash")
+        section_node = xml_document.DocumentElement.Item("BuildingDownwash")
         ' NotUsed defaults to True, so a file without a BuildingDownwash section still marks
         ' building input as defined at the check below.
-        BuildingDownwash.bNotUsed = GetChildValue(iniAermodNode, "NotUsed", "boo", True)
-        BuildingDownwash.bBPIPPRM = GetChildValue(iniAermodNode, "ExistingFile", "boo", False)
-        BuildingDownwash.bGeometry = GetChildValue(iniAermodNode, "Geometry", "boo", False)
+        BuildingDownwash.bNotUsed = GetChildValue(section_node, "NotUsed", "boo", True)
+        BuildingDownwash.bBPIPPRM = GetChildValue(section_node, "ExistingFile", "boo", False)
+        BuildingDownwash.bGeometry = GetChildValue(section_node, "Geometry", "boo", False)
         ' BPIPPRM wins over Geometry, the same precedence used when saving.
         If BuildingDownwash.bBPIPPRM Then
-            BuildingDownwash.sBPIPPRMFile = GetChildValue(iniAermodNode, "BPIPPRMFile", "str", String.Empty)
+            BuildingDownwash.sBPIPPRMFile = GetChildValue(section_node, "BPIPPRMFile", "str", String.Empty)
         ElseIf BuildingDownwash.bGeometry Then
-            BuildingDownwash.dBuildingHeight = GetChildValue(iniAermodNode, "BuildingHeight", "dbl", 0)
-            BuildingDownwash.dBuildingMaximumDimension = GetChildValue(iniAermodNode, "BuildingMaximumDimension", "dbl", 0)
-            BuildingDownwash.dBuildingMinimumDimension = GetChildValue(iniAermodNode, "BuildingMinimumDimension", "dbl", 0)
-            BuildingDownwash.dAngleToNorth = GetChildValue(iniAermodNode, "AngleToNorth", "dbl", 0)
-            BuildingDownwash.dStackDirection = GetChildValue(iniAermodNode, "StackDirection", "dbl", 0)
-            BuildingDownwash.dStackDistance = GetChildValue(iniAermodNode, "StackDistance", "dbl", 0)
+            BuildingDownwash.dBuildingHeight = GetChildValue(section_node, "BuildingHeight", "dbl", 0)
+            BuildingDownwash.dBuildingMaximumDimension = GetChildValue(section_node, "BuildingMaximumDimension", "dbl", 0)
+            BuildingDownwash.dBuildingMinimumDimension = GetChildValue(section_node, "BuildingMinimumDimension", "dbl", 0)
+            BuildingDownwash.dAngleToNorth = GetChildValue(section_node, "AngleToNorth", "dbl", 0)
+            BuildingDownwash.dStackDirection = GetChildValue(section_node, "StackDirection", "dbl", 0)
+            BuildingDownwash.dStackDistance = GetChildValue(section_node, "StackDistance", "dbl", 0)
         End If
         If BuildingDownwash.bNotUsed OrElse BuildingDownwash.bGeometry OrElse BuildingDownwash.bBPIPPRM Then
             InputDefined.bBuilding = True
         End If
 
-        iniAermodNode = iniDocument.DocumentElement.Item("Fumigation")
-        Fumigation.bInverseFumigation = GetChildValue(iniAermodNode, "InverseBreakupFumigation", "boo", False)
-        Fumigation.bShorelineFumigation = GetChildValue(iniAermodNode, "ShorelineFumigation", "boo", False)
+        section_node = xml_document.DocumentElement.Item("Fumigation")
+        Fumigation.bInverseFumigation = GetChildValue(section_node, "InverseBreakupFumigation", "boo", False)
+        Fumigation.bShorelineFumigation = GetChildValue(section_node, "ShorelineFumigation", "boo", False)
         If Fumigation.bShorelineFumigation Then
-            Fumigation.dShorelineDistance = GetChildValue(iniAermodNode, "ShorelineDistance", "dbl", Nothing)
-            Fumigation.bShorelineDirection = GetChildValue(iniAermodNode, "UseShorelineDirection", "boo", False)
+            Fumigation.dShorelineDistance = GetChildValue(section_node, "ShorelineDistance", "dbl", Nothing)
+            Fumigation.bShorelineDirection = GetChildValue(section_node, "UseShorelineDirection", "boo", False)
             If Fumigation.bShorelineDirection Then
-                Fumigation.dShorelineDirection = GetChildValue(iniAermodNode, "ShorelineDirection", "dbl", Nothing)
+                Fumigation.dShorelineDirection = GetChildValue(section_node, "ShorelineDirection", "dbl", Nothing)
             End If
         End If
 
-        iniAermodNode = iniDocument.DocumentElement.Item("Terrain")
-        Terrain.bSourceBaseEntered = GetChildValue(iniAermodNode, "SourceBaseEntered", "boo", True)
-        Terrain.bSourceBaseAERMAP = GetChildValue(iniAermodNode, "SourceBaseAERMAP", "boo", False)
-        Terrain.dSourceBaseHeight = GetChildValue(iniAermodNode, "SourceBaseHeight", "dbl", 0)
-        Terrain.dSourceX = GetChildValue(iniAermodNode, "SourceX", "dbl", 0)
-        Terrain.dSourceY = GetChildValue(iniAermodNode, "SourceY", "dbl", 0)
-        Terrain.iSourceUTM = GetChildValue(iniAermodNode, "SourceUTMZone", "int", 30)
-        Terrain.sDatum = GetChildValue(iniAermodNode, "Datum", "str", Datum.NAD83.ToString)
-        Terrain.sTerrainFormat = GetChildValue(iniAermodNode, "TerrainFormat", "str", TerrainFileFormat.DEM.ToString)
-        Terrain.sUnits = GetChildValue(iniAermodNode, "TerrainUnits", "str", TerrainUnits.METERS.ToString)
-        Terrain.iTerrainFiles = GetChildValue(iniAermodNode, "TerrainFiles", "int", 0)
+        section_node = xml_document.DocumentElement.Item("Terrain")
+        Terrain.bSourceBaseEntered = GetChildValue(section_node, "SourceBaseEntered", "boo", True)
+        Terrain.bSourceBaseAERMAP = GetChildValue(section_node, "SourceBaseAERMAP", "boo", False)
+        Terrain.dSourceBaseHeight = GetChildValue(section_node, "SourceBaseHeight", "dbl", 0)
+        Terrain.dSourceX = GetChildValue(section_node, "SourceX", "dbl", 0)
+        Terrain.dSourceY = GetChildValue(section_node, "SourceY", "dbl", 0)
+        Terrain.iSourceUTM = GetChildValue(section_node, "SourceUTMZone", "int", 30)
+        Terrain.sDatum = GetChildValue(section_node, "Datum", "str", Datum.NAD83.ToString)
+        Terrain.sTerrainFormat = GetChildValue(section_node, "TerrainFormat", "str", TerrainFileFormat.DEM.ToString)
+        Terrain.sUnits = GetChildValue(section_node, "TerrainUnits", "str", TerrainUnits.METERS.ToString)
+        Terrain.iTerrainFiles = GetChildValue(section_node, "TerrainFiles", "int", 0)
         ' Terrain counts as defined only when at least one terrain file is listed.
         If Terrain.iTerrainFiles > 0 Then
             ' Unlike the receptor array, this resize drops earlier names. Every entry then comes
             ' from the file, or is an empty string when its element is missing.
             ReDim Terrain.sTerrainFiles(Terrain.iTerrainFiles - 1)
             For I As Short = 1 To Terrain.iTerrainFiles
-                Terrain.sTerrainFiles(I - 1) = GetChildValue(iniAermodNode, "TerrainFile_" & I.ToString, "str", String.Empty)
+                Terrain.sTerrainFiles(I - 1) = GetChildValue(section_node, "TerrainFile_" & I.ToString, "str", String.Empty)
             Next I
             InputDefined.bTerrain = True
         End If
 
-        iniAermodNode = iniDocument.DocumentElement.Item("Chemistry")
-        Chemistry.bNotUsed = GetChildValue(iniAermodNode, "NotUsed", "boo", True)
-        Chemistry.bOLM = GetChildValue(iniAermodNode, "OLM", "boo", False)
-        Chemistry.bPVMRM = GetChildValue(iniAermodNode, "PVMRM", "boo", False)
+        section_node = xml_document.DocumentElement.Item("Chemistry")
+        Chemistry.bNotUsed = GetChildValue(section_node, "NotUsed", "boo", True)
+        Chemistry.bOLM = GetChildValue(section_node, "OLM", "boo", False)
+        Chemistry.bPVMRM = GetChildValue(section_node, "PVMRM", "boo", False)
         If Chemistry.bOLM Or Chemistry.bPVMRM Then
-            Chemistry.dNO2NOXRatio = GetChildValue(iniAermodNode, "NO2NOXRatio", "dbl", 0)
-            Chemistry.dOzoneConcentration = GetChildValue(iniAermodNode, "OzoneConcentration", "dbl", 0)
-            Chemistry.sOzoneUnits = GetChildValue(iniAermodNode, "OzoneUnits", "str", OzoneUnits.ugm3.ToString)
+            Chemistry.dNO2NOXRatio = GetChildValue(section_node, "NO2NOXRatio", "dbl", 0)
+            Chemistry.dOzoneConcentration = GetChildValue(section_node, "OzoneConcentration", "dbl", 0)
+            Chemistry.sOzoneUnits = GetChildValue(section_node, "OzoneUnits", "str", OzoneUnits.ugm3.ToString)
         End If
         ' Chemistry is always marked as defined. Its defaults (NotUsed True) are treated as
         ' complete input.
         InputDefined.bChemistry = True
 
-        iniAermodNode = iniDocument.DocumentElement.Item("Meteo")
-        Meteorology.dAnemometerHeight = GetChildValue(iniAermodNode, "AnemometerHeight", "dbl", 10)
-        Meteorology.dMinWS = GetChildValue(iniAermodNode, "MinimumWindSpeed", "dbl", 0.5)
-        Meteorology.dMinT = GetChildValue(iniAermodNode, "MinimumTemperature", "dbl", 250)
-        Meteorology.dMaxT = GetChildValue(iniAermodNode, "MaximumTemperature", "dbl", 310)
-        Meteorology.bAdjustUstar = GetChildValue(iniAermodNode, "AdjustUstar", "boo", False)
-        Meteorology.bManual = GetChildValue(iniAermodNode, "Manually", "boo", True)
-        Meteorology.bProfile = GetChildValue(iniAermodNode, "Profiles", "boo", False)
-        Meteorology.bAERSURFACE = GetChildValue(iniAermodNode, "AERSURFACE", "boo", False)
+        section_node = xml_document.DocumentElement.Item("Meteo")
+        Meteorology.dAnemometerHeight = GetChildValue(section_node, "AnemometerHeight", "dbl", 10)
+        Meteorology.dMinWS = GetChildValue(section_node, "MinimumWindSpeed", "dbl", 0.5)
+        Meteorology.dMinT = GetChildValue(section_node, "MinimumTemperature", "dbl", 250)
+        Meteorology.dMaxT = GetChildValue(section_node, "MaximumTemperature", "dbl", 310)
+        Meteorology.bAdjustUstar = GetChildValue(section_node, "AdjustUstar", "boo", False)
+        Meteorology.bManual = GetChildValue(section_node, "Manually", "boo", True)
+        Meteorology.bProfile = GetChildValue(section_node, "Profiles", "boo", False)
+        Meteorology.bAERSURFACE = GetChildValue(section_node, "AERSURFACE", "boo", False)
         If Meteorology.bAERSURFACE Then
-            Meteorology.sAERSURFACE = GetChildValue(iniAermodNode, "FileAERSURFACE", "str", String.Empty)
+            Meteorology.sAERSURFACE = GetChildValue(section_node, "FileAERSURFACE", "str", String.Empty)
         Else
-            Meteorology.dAlbedo = GetChildValue(iniAermodNode, "Albedo", "dbl", 0)
-            Meteorology.dBowenRatio = GetChildValue(iniAermodNode, "Bowen", "dbl", 0)
-            Meteorology.dRoughness = GetChildValue(iniAermodNode, "Roughness", "dbl", 0)
-            Meteorology.sSeason = GetChildValue(iniAermodNode, "Season", "str", String.Empty)
-            Meteorology.sMoistureProfile = GetChildValue(iniAermodNode, "MoistureProfile", "str", String.Empty)
-            Meteorology.sSurfaceProfile = GetChildValue(iniAermodNode, "SurfaceProfile", "str", String.Empty)
+            Meteorology.dAlbedo = GetChildValue(section_node, "Albedo", "dbl", 0)
+            Meteorology.dBowenRatio = GetChildValue(section_node, "Bowen", "dbl", 0)
+            Meteorology.dRoughness = GetChildValue(section_node, "Roughness", "dbl", 0)
+            Meteorology.sSeason = GetChildValue(section_node, "Season", "str", String.Empty)
+            Meteorology.sMoistureProfile = GetChildValue(section_node, "MoistureProfile", "str", String.Empty)
+            Meteorology.sSurfaceProfile = GetChildValue(section_node, "SurfaceProfile", "str", String.Empty)
         End If
         ' Meteorology counts as defined when either a positive roughness or an AERSURFACE file
         ' name is present. Whichever branch was skipped above keeps its previous values and can
         ' still satisfy this test.
         If Meteorology.dRoughness > 0 Or Meteorology.sAERSURFACE <> String.Empty Then InputDefined.bMeteorology = True
 
-        If Not iniAermodNode Is Nothing Then
-            iniAermodNode = Nothing
+        If Not section_node Is Nothing Then
+            section_node = Nothing
         End If
 
         'Make sure the menu is consistent with the input defined
