@@ -231,7 +231,7 @@ Public Class frmCharts
 
             'locate first row of data
             Dim iRow As Integer = -1
-            For i As Int16 = 0 To CInt(readText.GetUpperBound(0))
+            For i As Int16 = 0 To readText.GetUpperBound(0)
                 If readText(i).Contains("FLOW SECTOR ANALYSIS") Then
                     If Options.bUseTerrain Then
                         iRow = i + 9
@@ -245,7 +245,7 @@ Public Class frmCharts
 
             'load data into arrays
             Dim indx As Integer = -1
-            For i As Int16 = CInt(iRow) To CInt(iRow + 35)
+            For i As Int16 = iRow To iRow + 35
                 Dim linearr() As String = System.Text.RegularExpressions.Regex.Split(readText(i).Replace("*", " ").Trim(), "\s+")
                 indx = indx + 1
                 ReDim Preserve dX(indx), dC(indx)
@@ -441,10 +441,10 @@ Public Class frmCharts
                 crAxis.Minimum = Double.NaN
                 crAxis.Maximum = Double.NaN
             Else
-                crAxis.Minimum = CDbl(ChartOptions(ChartType).XAxis.Scale.rMin)
-                crAxis.Maximum = CDbl(ChartOptions(ChartType).XAxis.Scale.rMax)
+                crAxis.Minimum = ChartOptions(ChartType).XAxis.Scale.rMin
+                crAxis.Maximum = ChartOptions(ChartType).XAxis.Scale.rMax
             End If
-            If ChartOptions(ChartType).XAxis.Scale.dInterval > 0 Then crAxis.Interval = CDbl(ChartOptions(ChartType).XAxis.Scale.dInterval)
+            If ChartOptions(ChartType).XAxis.Scale.dInterval > 0 Then crAxis.Interval = ChartOptions(ChartType).XAxis.Scale.dInterval
 
             crAxis.LineColor = Color.FromArgb(ChartOptions(ChartType).XAxis.LineColor.R, ChartOptions(ChartType).XAxis.LineColor.G, ChartOptions(ChartType).XAxis.LineColor.B)
             crAxis.LineWidth = ChartOptions(ChartType).XAxis.iLineWidth
@@ -457,23 +457,23 @@ Public Class frmCharts
 
             'Grids
             crAxis.MinorGrid.Enabled = ChartOptions(ChartType).XAxis.MinorGrid.bEnabled
-            crAxis.MinorGrid.Interval = CDbl(ChartOptions(ChartType).XAxis.MinorGrid.rInterval)
+            crAxis.MinorGrid.Interval = ChartOptions(ChartType).XAxis.MinorGrid.rInterval
             crAxis.MinorGrid.LineWidth = ChartOptions(ChartType).XAxis.MinorGrid.iLineWidth
             crAxis.MinorGrid.LineColor = Color.FromArgb(ChartOptions(ChartType).XAxis.MinorGrid.LineColor.R, ChartOptions(ChartType).XAxis.MinorGrid.LineColor.G, ChartOptions(ChartType).XAxis.MinorGrid.LineColor.B)
             crAxis.MinorGrid.LineDashStyle = ChartOptions(ChartType).XAxis.MinorGrid.LineDashStyle
 
             crAxis.MajorGrid.Enabled = ChartOptions(ChartType).XAxis.MajorGrid.bEnabled
-            crAxis.MajorGrid.Interval = CDbl(ChartOptions(ChartType).XAxis.MajorGrid.rInterval)
+            crAxis.MajorGrid.Interval = ChartOptions(ChartType).XAxis.MajorGrid.rInterval
             crAxis.MajorGrid.LineWidth = ChartOptions(ChartType).XAxis.MajorGrid.iLineWidth
             crAxis.MajorGrid.LineColor = Color.FromArgb(ChartOptions(ChartType).XAxis.MajorGrid.LineColor.R, ChartOptions(ChartType).XAxis.MajorGrid.LineColor.G, ChartOptions(ChartType).XAxis.MajorGrid.LineColor.B)
             crAxis.MajorGrid.LineDashStyle = ChartOptions(ChartType).XAxis.MajorGrid.LineDashStyle
 
             'Tick Marks
             crAxis.MinorTickMark.Enabled = ChartOptions(ChartType).XAxis.MinorTickMark.bEnabled
-            crAxis.MinorTickMark.Interval = CDbl(ChartOptions(ChartType).XAxis.MinorTickMark.rInterval)
+            crAxis.MinorTickMark.Interval = ChartOptions(ChartType).XAxis.MinorTickMark.rInterval
 
             crAxis.MajorTickMark.Enabled = ChartOptions(ChartType).XAxis.MajorTickMark.bEnabled
-            crAxis.MajorTickMark.Interval = CDbl(ChartOptions(ChartType).XAxis.MajorTickMark.rInterval)
+            crAxis.MajorTickMark.Interval = ChartOptions(ChartType).XAxis.MajorTickMark.rInterval
 
             crAxis = Nothing
         Catch ex As Exception
@@ -498,10 +498,10 @@ Public Class frmCharts
                 crAxis.Minimum = Double.NaN
                 crAxis.Maximum = Double.NaN
             Else
-                crAxis.Minimum = CDbl(ChartOptions(ChartType).YAxis.Scale.rMin)
-                crAxis.Maximum = CDbl(ChartOptions(ChartType).YAxis.Scale.rMax)
+                crAxis.Minimum = ChartOptions(ChartType).YAxis.Scale.rMin
+                crAxis.Maximum = ChartOptions(ChartType).YAxis.Scale.rMax
             End If
-            If ChartOptions(ChartType).YAxis.Scale.dInterval > 0 Then crAxis.Interval = CDbl(ChartOptions(ChartType).YAxis.Scale.dInterval)
+            If ChartOptions(ChartType).YAxis.Scale.dInterval > 0 Then crAxis.Interval = ChartOptions(ChartType).YAxis.Scale.dInterval
 
             crAxis.LineColor = Color.FromArgb(ChartOptions(ChartType).YAxis.LineColor.R, ChartOptions(ChartType).YAxis.LineColor.G, ChartOptions(ChartType).YAxis.LineColor.B)
             crAxis.LineWidth = ChartOptions(ChartType).YAxis.iLineWidth
@@ -514,23 +514,23 @@ Public Class frmCharts
 
             'Grids
             crAxis.MinorGrid.Enabled = ChartOptions(ChartType).YAxis.MinorGrid.bEnabled
-            crAxis.MinorGrid.Interval = CDbl(ChartOptions(ChartType).YAxis.MinorGrid.rInterval)
+            crAxis.MinorGrid.Interval = ChartOptions(ChartType).YAxis.MinorGrid.rInterval
             crAxis.MinorGrid.LineWidth = ChartOptions(ChartType).YAxis.MinorGrid.iLineWidth
             crAxis.MinorGrid.LineColor = Color.FromArgb(ChartOptions(ChartType).YAxis.MinorGrid.LineColor.R, ChartOptions(ChartType).YAxis.MinorGrid.LineColor.G, ChartOptions(ChartType).YAxis.MinorGrid.LineColor.B)
             crAxis.MinorGrid.LineDashStyle = ChartOptions(ChartType).YAxis.MinorGrid.LineDashStyle
 
             crAxis.MajorGrid.Enabled = ChartOptions(ChartType).YAxis.MajorGrid.bEnabled
-            crAxis.MajorGrid.Interval = CDbl(ChartOptions(ChartType).YAxis.MajorGrid.rInterval)
+            crAxis.MajorGrid.Interval = ChartOptions(ChartType).YAxis.MajorGrid.rInterval
             crAxis.MajorGrid.LineWidth = ChartOptions(ChartType).YAxis.MajorGrid.iLineWidth
             crAxis.MajorGrid.LineColor = Color.FromArgb(ChartOptions(ChartType).YAxis.MajorGrid.LineColor.R, ChartOptions(ChartType).YAxis.MajorGrid.LineColor.G, ChartOptions(ChartType).YAxis.MajorGrid.LineColor.B)
             crAxis.MajorGrid.LineDashStyle = ChartOptions(ChartType).YAxis.MajorGrid.LineDashStyle
 
             'Tick Marks
             crAxis.MinorTickMark.Enabled = ChartOptions(ChartType).YAxis.MinorTickMark.bEnabled
-            crAxis.MinorTickMark.Interval = CDbl(ChartOptions(ChartType).YAxis.MinorTickMark.rInterval)
+            crAxis.MinorTickMark.Interval = ChartOptions(ChartType).YAxis.MinorTickMark.rInterval
 
             crAxis.MajorTickMark.Enabled = ChartOptions(ChartType).YAxis.MajorTickMark.bEnabled
-            crAxis.MajorTickMark.Interval = CDbl(ChartOptions(ChartType).YAxis.MajorTickMark.rInterval)
+            crAxis.MajorTickMark.Interval = ChartOptions(ChartType).YAxis.MajorTickMark.rInterval
 
             crAxis = Nothing
         Catch ex As Exception
@@ -555,10 +555,10 @@ Public Class frmCharts
                 crAxis.Minimum = Double.NaN
                 crAxis.Maximum = Double.NaN
             Else
-                crAxis.Minimum = CDbl(ChartOptions(ChartType).Y2Axis.Scale.rMin)
-                crAxis.Maximum = CDbl(ChartOptions(ChartType).Y2Axis.Scale.rMax)
+                crAxis.Minimum = ChartOptions(ChartType).Y2Axis.Scale.rMin
+                crAxis.Maximum = ChartOptions(ChartType).Y2Axis.Scale.rMax
             End If
-            If ChartOptions(ChartType).Y2Axis.Scale.dInterval > 0 Then crAxis.Interval = CDbl(ChartOptions(ChartType).Y2Axis.Scale.dInterval)
+            If ChartOptions(ChartType).Y2Axis.Scale.dInterval > 0 Then crAxis.Interval = ChartOptions(ChartType).Y2Axis.Scale.dInterval
 
             crAxis.LineColor = Color.FromArgb(ChartOptions(ChartType).Y2Axis.LineColor.R, ChartOptions(ChartType).Y2Axis.LineColor.G, ChartOptions(ChartType).Y2Axis.LineColor.B)
             crAxis.LineWidth = ChartOptions(ChartType).Y2Axis.iLineWidth
@@ -571,23 +571,23 @@ Public Class frmCharts
 
             'Grids
             crAxis.MinorGrid.Enabled = ChartOptions(ChartType).Y2Axis.MinorGrid.bEnabled
-            crAxis.MinorGrid.Interval = CDbl(ChartOptions(ChartType).Y2Axis.MinorGrid.rInterval)
+            crAxis.MinorGrid.Interval = ChartOptions(ChartType).Y2Axis.MinorGrid.rInterval
             crAxis.MinorGrid.LineWidth = ChartOptions(ChartType).Y2Axis.MinorGrid.iLineWidth
             crAxis.MinorGrid.LineColor = Color.FromArgb(ChartOptions(ChartType).Y2Axis.MinorGrid.LineColor.R, ChartOptions(ChartType).Y2Axis.MinorGrid.LineColor.G, ChartOptions(ChartType).Y2Axis.MinorGrid.LineColor.B)
             crAxis.MinorGrid.LineDashStyle = ChartOptions(ChartType).Y2Axis.MinorGrid.LineDashStyle
 
             crAxis.MajorGrid.Enabled = ChartOptions(ChartType).Y2Axis.MajorGrid.bEnabled
-            crAxis.MajorGrid.Interval = CDbl(ChartOptions(ChartType).Y2Axis.MajorGrid.rInterval)
+            crAxis.MajorGrid.Interval = ChartOptions(ChartType).Y2Axis.MajorGrid.rInterval
             crAxis.MajorGrid.LineWidth = ChartOptions(ChartType).Y2Axis.MajorGrid.iLineWidth
             crAxis.MajorGrid.LineColor = Color.FromArgb(ChartOptions(ChartType).Y2Axis.MajorGrid.LineColor.R, ChartOptions(ChartType).Y2Axis.MajorGrid.LineColor.G, ChartOptions(ChartType).Y2Axis.MajorGrid.LineColor.B)
             crAxis.MajorGrid.LineDashStyle = ChartOptions(ChartType).Y2Axis.MajorGrid.LineDashStyle
 
             'Tick Marks
             crAxis.MinorTickMark.Enabled = ChartOptions(ChartType).Y2Axis.MinorTickMark.bEnabled
-            crAxis.MinorTickMark.Interval = CDbl(ChartOptions(ChartType).Y2Axis.MinorTickMark.rInterval)
+            crAxis.MinorTickMark.Interval = ChartOptions(ChartType).Y2Axis.MinorTickMark.rInterval
 
             crAxis.MajorTickMark.Enabled = ChartOptions(ChartType).Y2Axis.MajorTickMark.bEnabled
-            crAxis.MajorTickMark.Interval = CDbl(ChartOptions(ChartType).Y2Axis.MajorTickMark.rInterval)
+            crAxis.MajorTickMark.Interval = ChartOptions(ChartType).Y2Axis.MajorTickMark.rInterval
 
             crAxis = Nothing
         Catch ex As Exception
