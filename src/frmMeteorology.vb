@@ -392,10 +392,10 @@ Public Class frmMeteorology
     End Sub
     Private Sub GetSurfaceParameters()
 
-        Dim bBowenIndex As Byte
-        Dim bRoughIndex As Byte
-        Dim bSeasonIndex As Byte
-        Dim bMoistureIndex As Byte
+        Dim iBowenIndex As Byte
+        Dim iRoughIndex As Byte
+        Dim iSeasonIndex As Byte
+        Dim iMoistureIndex As Byte
 
         'Only once the form is loaded
         If Not bLoaded Then Exit Sub
@@ -404,18 +404,18 @@ Public Class frmMeteorology
         ' then no table value to look up.
         If Me.cmbSeason.SelectedIndex < 0 Or Me.cmbSurfaceProfile.SelectedIndex < 0 Or Me.cmbMoistureProfile.SelectedIndex < 0 Then Exit Sub
         'Get the index from the ComboBox
-        bSeasonIndex = Me.cmbSeason.SelectedIndex
-        bRoughIndex = Me.cmbSurfaceProfile.SelectedIndex
-        bMoistureIndex = Me.cmbMoistureProfile.SelectedIndex
+        iSeasonIndex = Me.cmbSeason.SelectedIndex
+        iRoughIndex = Me.cmbSurfaceProfile.SelectedIndex
+        iMoistureIndex = Me.cmbMoistureProfile.SelectedIndex
         ' Rows of the roughness and albedo tables follow the order of sSurface, and columns follow
         ' the order of sSeasons.
-        Me.txtRoughness.Text = dRoughnessValues(bRoughIndex, bSeasonIndex).ToString()
-        Me.txtAlbedo.Text = dAlbedoValues(bRoughIndex, bSeasonIndex).ToString
+        Me.txtRoughness.Text = dRoughnessValues(iRoughIndex, iSeasonIndex).ToString()
+        Me.txtAlbedo.Text = dAlbedoValues(iRoughIndex, iSeasonIndex).ToString
         ' The Bowen table holds one block of rows per moisture profile, and each block has one row
         ' per surface profile. With 8 surface profiles, surface index 2 and moisture index 1 give
         ' row 2 + 8 * 1 = 10.
-        bBowenIndex = bRoughIndex + (modDeclarations.sSurface.GetUpperBound(0) + 1) * bMoistureIndex
-        Me.txtBowen.Text = dBowenValues(bBowenIndex, bSeasonIndex).ToString
+        iBowenIndex = iRoughIndex + (modDeclarations.sSurface.GetUpperBound(0) + 1) * iMoistureIndex
+        Me.txtBowen.Text = dBowenValues(iBowenIndex, iSeasonIndex).ToString
 
     End Sub
     Private Sub SetUnitsMeteo()
